@@ -23,6 +23,55 @@ Public Class CAnsShtHeader
     End Property
 
     ''' <summary>
+    ''' Lays out the header of one answer-sheet page from properties.Header: Field 1 on the left and
+    ''' Field 2 centred on one row, then the instructions below them. With lines visible, a rule
+    ''' separates the fields from the instructions and a border goes round the whole header. When
+    ''' the header is not visible nothing is added and Height stays 0, as in CAnsShtFooter.
+    ''' </summary>
+    Public Sub New(ByVal intLeft As Integer, ByVal intTop As Integer, ByVal intWidth As Integer, ByVal properties As CAnsShtProperties)
+        Const intInset As Integer = 5
+        Dim objHeader As CAnsShtHeaderProperties
+        Dim intInnerLeft As Integer = intLeft + intInset
+        Dim intInnerWidth As Integer = intWidth - 2 * intInset
+        Dim intStringWidth As Integer
+        Dim blnLines As Boolean
+
+        m_strModuleName = "CAnsShtHeader"
+        Labels = New CLabelCollection
+        Lines = New CLineCollection
+        Try
+            objHeader = properties.Header
+            If GetBooleanFromYesNo(objHeader.Visible) Then
+                blnLines = (objHeader.LinesVisible = "Yes")
+                LineColor = objHeader.MyLineColor
+                LineWidth = Integer.Parse(objHeader.LineWidth)
+
+                Labels.Add(New CLabel(objHeader.Field1, intInnerLeft, intTop + intInset, intInnerWidth \ 2, objHeader.MyFieldFont, objHeader.MyFieldColor))
+                ' Field 2 is centred: left 50, width 700 and text width 100 give 50 + 350 - 50 = 350.
+                intStringWidth = GetStringWidth(objHeader.Field2, objHeader.MyFieldFont)
+                Labels.Add(New CLabel(objHeader.Field2, intInnerLeft + intInnerWidth \ 2 - intStringWidth \ 2, intTop + intInset, intInnerWidth \ 2, objHeader.MyFieldFont, objHeader.MyFieldColor))
+                Height = intInset + Math.Max(Labels(0).Height, Labels(1).Height)
+
+                If objHeader.Instructions <> String.Empty Then
+                    If blnLines Then
+                        Lines.Add(New CLine(intLeft, intLeft + intWidth, intTop + Height, intTop + Height, LineWidth, LineColor))
+                        Height += LineWidth
+                    End If
+                    Labels.Add(New CLabel(objHeader.Instructions, intInnerLeft, intTop + Height + intInset, intInnerWidth, objHeader.MyInstructionsFont, objHeader.MyInstructionsColor))
+                    Height += intInset + Labels(2).Height
+                End If
+
+                Height += intInset
+                If blnLines Then Rect = New Rectangle(intLeft, intTop, intWidth, Height)
+                ' The padding below the header, as in the other headers and footers.
+                Height += 20
+            End If
+        Catch ex As Exception
+            HandleException(m_strModuleName, ex)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Draws in a fixed order, so later parts paint over earlier ones: labels, then the optional
     ''' border rectangle, then lines.
     ''' </summary>

@@ -98,6 +98,7 @@ Namespace Jalbebex.TalneRix
                 Dim colorSectionTitle As Color
                 Dim intItemsPerPage As Integer
                 Dim intInfiniteLoopCheck As Integer
+                Dim intIndex As Integer
 
                 'Initialize the variables.
                 intItemsPerPage = 0
@@ -276,7 +277,7 @@ Namespace Jalbebex.TalneRix
                         ' This also stops the page loop once every item has been placed, so no
                         ' trailing empty page is added.
                         If intIndex = intItemsPerPage Then Exit Do
-                        objItemDef = Items.Item(intIndex)
+                        objItemDef = Items(intIndex)
 
                         ' The test is strictly less than. An item exactly as tall as the remaining
                         ' space goes to the next column.

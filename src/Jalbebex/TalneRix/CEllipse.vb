@@ -218,7 +218,7 @@ Namespace Jalbebex.TalneRix
                 MExceptionHandler.HandleException(m_strModuleName, ex)
             End Try
         End Sub
-        Public ReadOnly Property Item(ByVal index As Integer) As CEllipse
+        Default Public ReadOnly Property Item(ByVal index As Integer) As CEllipse
             Get
                 Try
                     ' A bad index is reported, and Nothing is returned.
@@ -229,7 +229,7 @@ Namespace Jalbebex.TalneRix
                 End Try
             End Get
         End Property
-        Public ReadOnly Property Item(ByVal strKey As String) As CEllipse
+        Default Public ReadOnly Property Item(ByVal strKey As String) As CEllipse
             Get
                 Try
                     If strKey = Nothing Then Return Nothing

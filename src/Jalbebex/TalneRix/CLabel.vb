@@ -250,7 +250,7 @@ Namespace Jalbebex.TalneRix
                 MExceptionHandler.HandleException(m_strModuleName, ex)
             End Try
         End Sub
-        Public ReadOnly Property Item(ByVal index As Integer) As CLabel
+        Default Public ReadOnly Property Item(ByVal index As Integer) As CLabel
             Get
                 Try
                     Return List.Item(index)
@@ -260,7 +260,7 @@ Namespace Jalbebex.TalneRix
                 End Try
             End Get
         End Property
-        Public ReadOnly Property Item(ByVal strKey As String) As CLabel
+        Default Public ReadOnly Property Item(ByVal strKey As String) As CLabel
             Get
                 Try
                     ' An empty or Nothing key returns Nothing without searching.

@@ -859,7 +859,7 @@ Module MUtilities
     'POSTCONDITION: RETURNS INT WHICH RETPRESENTS HEIGHT OF STRING GIVEN SPECIFIED FONT 
     Public Function GetSingleLineStringHeight(ByVal strText As String, ByVal objFont As Font) As Integer
         Try
-            Dim g As Graphics = MStartUp.Workspace.Graphics()
+            Dim g As Graphics = MStartUp.Workspace.Graphics
             g.TextRenderingHint = TextRenderingHint.AntiAlias
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
@@ -882,7 +882,7 @@ Module MUtilities
 
             intWidth = CInt(sngWidth)
 
-            g = MStartUp.Workspace.Graphics()
+            g = MStartUp.Workspace.Graphics
             g.TextRenderingHint = TextRenderingHint.AntiAlias
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             With g.MeasureString(strText, objFont, intWidth, strFormat)
@@ -908,7 +908,7 @@ Module MUtilities
             Dim strFormat As StringFormat = StringFormat.GenericDefault
             Dim intHeight As Integer = 0
 
-            g = MStartUp.Workspace.Graphics()
+            g = MStartUp.Workspace.Graphics
             g.TextRenderingHint = TextRenderingHint.AntiAlias
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             intHeight = CInt(g.MeasureString(strText, objFont, intWidth, strFormat).Height)
@@ -931,7 +931,7 @@ Module MUtilities
             strFormat.Alignment = StringAlignment.Near
             strFormat.LineAlignment = StringAlignment.Near
 
-            g = MStartUp.Workspace.Graphics()
+            g = MStartUp.Workspace.Graphics
             g.TextRenderingHint = TextRenderingHint.AntiAlias
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             With g.MeasureString(strText, objFont, pntOrigin, strFormat)
@@ -954,7 +954,7 @@ Module MUtilities
             strFormat.Alignment = StringAlignment.Near
             strFormat.LineAlignment = StringAlignment.Near
 
-            g = MStartUp.Workspace.Graphics()
+            g = MStartUp.Workspace.Graphics
             g.TextRenderingHint = TextRenderingHint.AntiAlias
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             With g.MeasureString(strText, objFont, pntOrigin, strFormat)

@@ -48,7 +48,7 @@ Partial Public Class TestDocument
 
                 'randomize items
                 If objRand.chkTestItems.Checked Then
-                    lstNewDataOrder = Jalbebex.MUtilities.RandomizeObjects(lstNewDataOrder)
+                    lstNewDataOrder = Jalbebex.TalneRix.MUtilities.RandomizeObjects(lstNewDataOrder)
                 End If
 
 
@@ -209,7 +209,7 @@ Partial Public Class TestDocument
             Me.ListView1.BeginUpdate()
             If DataItems.Count > 0 Then
                 strTemp = String.Empty
-                Dim DataItemList As ArrayList
+                Dim DataItemList As CDataItemCollection
                 DataItemList = DataItems
                 ' Setting Checked in code raises ItemCheck. The flag makes that handler return, so
                 ' refreshing the list does not change IsActive or renumber the test.
@@ -234,7 +234,7 @@ Partial Public Class TestDocument
                             objListItem.SubItems(2).Text = objDataItem.Marks.ToString
                         End If
 
-                        objListItem.SubItems(3).Text = Jalbebex.MUtilities.StripReturns(objDataItem.Text.Trim)
+                        objListItem.SubItems(3).Text = Jalbebex.TalneRix.MUtilities.StripReturns(objDataItem.Text.Trim)
 
                     Catch ex As Exception
                     End Try
@@ -262,7 +262,7 @@ Partial Public Class TestDocument
             Me.ListView1.Items.Clear()
             If DataItems.Count > 0 Then
                 strTemp = String.Empty
-                Dim DataItemList As ArrayList
+                Dim DataItemList As CDataItemCollection
                 DataItemList = DataItems
                 ' Same guard as in UpdateListValues: checking rows while rebuilding must not reach
                 ' the ItemCheck logic.
@@ -283,7 +283,7 @@ Partial Public Class TestDocument
                         objListItem.SubItems.Add(objDataItem.Marks.ToString)
                     End If
 
-                    strTemp = Jalbebex.MUtilities.StripReturns(objDataItem.Text.Trim)
+                    strTemp = Jalbebex.TalneRix.MUtilities.StripReturns(objDataItem.Text.Trim)
 
                     objListItem.SubItems.Add(strTemp)
                     Me.ListView1.Items.Add(objListItem)
@@ -388,7 +388,7 @@ Partial Public Class TestDocument
         Try
             Dim objDataItem As CDataItem
             Dim intCurrentQuestionNumber As Integer
-            Dim DataItemList As ArrayList
+            Dim DataItemList As CDataItemCollection
             DataItemList = DataItems
             For Each objDataItem In DataItemList
                 If objDataItem.IsActive Then
@@ -416,7 +416,7 @@ Partial Public Class TestDocument
             ' Rows are matched to data items by position, so this runs only when the list and the
             ' collection have the same length.
             If DataItems.Count > 0 AndAlso DataItems.Count = Me.ListView1.Items.Count Then
-                Dim DataItemList As ArrayList
+                Dim DataItemList As CDataItemCollection
                 DataItemList = DataItems
                 Dim intCurrentQuestionNumber As Integer = 0
                 For Each objDataItem In DataItemList

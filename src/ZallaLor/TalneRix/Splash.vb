@@ -1,15 +1,15 @@
-Namespace ZallaLor.TalneRix
-Public Class Splash
+Namespace Jalbebex.TalneRix
+Public Class FSplash
 
     Private Sub FSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        LabelApplicationName.Font = Utilities.GetSafeFont("Georgia", 20, FontStyle.Regular)
-        LabelVersion.Font = Utilities.GetSafeFont("Georgia", 10, FontStyle.Regular)
-        LabelCopyright.Font = Utilities.GetSafeFont("Arial", 7.5, FontStyle.Regular)
+        LabelApplicationName.Font = MUtilities.GetSafeFont("Georgia", 20, FontStyle.Regular)
+        LabelVersion.Font = MUtilities.GetSafeFont("Georgia", 10, FontStyle.Regular)
+        LabelCopyright.Font = MUtilities.GetSafeFont("Arial", 7.5, FontStyle.Regular)
 
         LabelApplicationName.Text = My.Application.Info.ProductName
         LabelVersion.Text = String.Format(Globalization.CultureInfo.CurrentCulture, My.Resources.LabelVersion & " {0}.{1}.{2}.{3} ", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build, My.Application.Info.Version.Revision)
 
-        If MGlobal.MyGlobalVariables.Eval Then
+        If MGlobal.[Global].Eval Then
             ' This relies on the trailing space in the version format to separate the marker.
             LabelVersion.Text &= My.Resources.TitleEvaluation
         End If
