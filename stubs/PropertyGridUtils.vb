@@ -2,6 +2,8 @@
 ' Only the members the program calls: DisplayName and PropertyOrder attributes, and a type
 ' converter that hands the grid an object's properties in PropertyOrder order, labelled by their
 ' DisplayName, with nested option objects expandable.
+' Mono's PropertyGrid (6.8) lists each level sorted by label whatever order it is handed (its
+' GridItemCollection is a SortedList keyed on the label), so that order shows on .NET's grid only.
 Imports System.ComponentModel
 Imports System.Globalization
 
