@@ -447,6 +447,9 @@ Namespace DevComponents.DotNetBar
 
         Friend Overrides Function CreateView(ByVal inMenu As Boolean) As ToolStripItem
             Dim objView As New ToolStripControlHost(m_combo)
+            ' Mono's finalizer of a host disposes the hosted combo off the UI thread, which ends the
+            ' process at exit; the host is disposed with its toolbar instead.
+            GC.SuppressFinalize(objView)
             Views.Add(objView)
             objView.ToolTipText = Tooltip
             Return objView
