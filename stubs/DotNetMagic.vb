@@ -174,7 +174,8 @@ Namespace Crownwood.DotNetMagic.Controls
         Private Sub SelectPage(ByVal objPage As TabPage)
             Dim objOld As TabPage = m_selected
             If objOld IsNot Nothing AndAlso m_pages.IndexOf(objOld) < 0 Then objOld = Nothing
-            RaiseEvent SelectionChanging(Me, objOld, objPage)
+            ' A first selection leaves no page, so only SelectionChanged is raised for it.
+            If objOld IsNot Nothing Then RaiseEvent SelectionChanging(Me, objOld, objPage)
             m_selected = objPage
             For Each objOther As TabPage In m_pages
                 objOther.Visible = objOther Is objPage

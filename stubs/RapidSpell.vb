@@ -2,7 +2,9 @@
 ' package registry serves). Only the members the program calls: it checks text against a word-list
 ' file (one word per line), reports each unknown word with its position, suggests dictionary words
 ' within two edits, ignores words for the run and keeps added words in a user dictionary file.
-' With no dictionary file set it uses the system word list, /usr/share/dict/words.
+' Until DictFilePath names a file it uses the system's English word list, /usr/share/dict/words,
+' as the library uses its built-in English dictionary; it has no user dictionary until
+' SetUserDictionary names one.
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Text.RegularExpressions
@@ -61,9 +63,11 @@ Namespace Com.Keyoti.RapidSpell
     End Class
 
     Public Class RapidSpellChecker
+        ''' <summary>The built-in English word list, used until DictFilePath names another.</summary>
         Private Const DefaultDictionary As String = "/usr/share/dict/words"
         Private Shared ReadOnly s_cache As New Dictionary(Of String, HashSet(Of String))
-        Private Shared ReadOnly s_word As New Regex("[\p{L}][\p{L}']*")
+        ''' <summary>A word: letters and digits, with apostrophes inside (don't, l'homme).</summary>
+        Private Shared ReadOnly s_word As New Regex("[\p{L}\p{M}\p{N}]+(?:['\u2019][\p{L}\p{M}\p{N}]+)*")
 
         Private m_dictFilePath As String = ""
         Private m_words As HashSet(Of String)
@@ -76,6 +80,7 @@ Namespace Com.Keyoti.RapidSpell
         Public currentBadWordStart As Integer
         Public currentBadWordEnd As Integer
 
+        ''' <summary>In French and Italian a word may start with an elided word (l'homme, dell'anno).</summary>
         Public Property LanguageParser As LanguageType
 
         Public Property DictFilePath() As String
@@ -106,54 +111,97 @@ Namespace Com.Keyoti.RapidSpell
             m_ignored.Add(word)
         End Sub
 
-        ''' <summary>The next unknown word at or after the position, or Nothing when there is none.</summary>
+        ''' <summary>
+        ''' The first unknown word of the text that starts at or after the position (a word the
+        ''' position falls inside is passed over), or Nothing when there is none. Words with
+        ''' digits are not checked.
+        ''' </summary>
         Public Function NextBadWord() As BadWord
             m_current = Nothing
-            Dim objMatch As Match = s_word.Match(m_text, Math.Max(0, Math.Min(m_position, m_text.Length)))
-            Do While objMatch.Success
-                Dim strWord As String = objMatch.Value.TrimEnd("'"c)
-                If Not IsKnown(strWord) Then
+            For Each objMatch As Match In s_word.Matches(m_text)
+                If objMatch.Index >= m_position AndAlso Not objMatch.Value.Any(AddressOf Char.IsDigit) AndAlso Not IsKnown(objMatch.Value) Then
                     currentBadWordStart = objMatch.Index
-                    currentBadWordEnd = objMatch.Index + strWord.Length
+                    currentBadWordEnd = objMatch.Index + objMatch.Length
                     m_position = currentBadWordEnd
-                    m_current = New BadWord(strWord)
+                    m_current = New BadWord(objMatch.Value)
                     Return m_current
                 End If
-                objMatch = objMatch.NextMatch()
-            Loop
+            Next
             m_position = m_text.Length
             Return Nothing
         End Function
 
-        ''' <summary>Dictionary words within two edits of the current bad word, nearest first.</summary>
+        ''' <summary>
+        ''' Up to ten dictionary words within two edits of the current bad word (an exchange of
+        ''' neighbouring letters is one edit), nearest first; among equals, those with the same
+        ''' letters, the same case and no added apostrophe come first, then those that share the
+        ''' longer beginning and ending with it.
+        ''' </summary>
         Public Function FindSuggestions() As ArrayList
             If m_current Is Nothing Then Throw New NoCurrentBadWordException
-            Dim strWord As String = m_current.GetWord()
+            Dim strWord As String = m_current.GetWord().Replace(ChrW(&H2019), "'"c)
             Dim strLower As String = strWord.ToLowerInvariant()
-            Dim objFound As New List(Of KeyValuePair(Of Integer, String))
+            Dim strLetters As String = New String(strLower.OrderBy(Function(c) c).ToArray())
+            Dim objFound As New List(Of Tuple(Of Integer, Integer, Integer, String))
             For Each strCandidate As String In Words()
                 If Math.Abs(strCandidate.Length - strLower.Length) <= 2 Then
-                    Dim intDistance As Integer = EditDistance(strLower, strCandidate.ToLowerInvariant())
-                    If intDistance <= 2 Then objFound.Add(New KeyValuePair(Of Integer, String)(intDistance, strCandidate))
+                    Dim strCandidateLower As String = strCandidate.ToLowerInvariant()
+                    Dim intDistance As Integer = EditDistance(strLower, strCandidateLower)
+                    If intDistance <= 2 Then
+                        Dim intRank As Integer = 0
+                        If New String(strCandidateLower.OrderBy(Function(c) c).ToArray()) <> strLetters Then intRank += 4
+                        If strCandidate <> strCandidateLower AndAlso strWord = strLower Then intRank += 2
+                        If strCandidate.Contains("'") AndAlso Not strWord.Contains("'") Then intRank += 1
+                        Dim intShared As Integer = 0
+                        Do While intShared < Math.Min(strLower.Length, strCandidateLower.Length) AndAlso strLower(intShared) = strCandidateLower(intShared)
+                            intShared += 1
+                        Loop
+                        Dim intEnd As Integer = 1
+                        Do While intEnd <= Math.Min(strLower.Length, strCandidateLower.Length) AndAlso strLower(strLower.Length - intEnd) = strCandidateLower(strCandidateLower.Length - intEnd)
+                            intShared += 1
+                            intEnd += 1
+                        Loop
+                        objFound.Add(Tuple.Create(intDistance, intRank, -intShared, strCandidate))
+                    End If
                 End If
             Next
             Dim objResult As New ArrayList
-            For Each objPair In objFound.OrderBy(Function(p) p.Key).ThenBy(Function(p) p.Value, StringComparer.Ordinal).Take(10)
-                Dim strSuggestion As String = objPair.Value
-                ' A capitalised word gets capitalised suggestions.
-                If Char.IsUpper(strWord(0)) Then strSuggestion = Char.ToUpper(strSuggestion(0)) & strSuggestion.Substring(1)
+            For Each objFind In objFound.OrderBy(Function(t) t.Item1).ThenBy(Function(t) t.Item2).ThenBy(Function(t) t.Item3).ThenBy(Function(t) t.Item4, StringComparer.Ordinal)
+                Dim strSuggestion As String = objFind.Item4
+                ' A word in capitals gets capitals, a capitalised word capitalised suggestions.
+                If strWord.Length > 1 AndAlso strWord = strWord.ToUpperInvariant() Then
+                    strSuggestion = strSuggestion.ToUpperInvariant()
+                ElseIf Char.IsUpper(strWord(0)) Then
+                    strSuggestion = Char.ToUpper(strSuggestion(0)) & strSuggestion.Substring(1)
+                End If
                 If Not objResult.Contains(strSuggestion) Then objResult.Add(strSuggestion)
+                If objResult.Count = 10 Then Exit For
             Next
             Return objResult
         End Function
 
+        ''' <summary>
+        ''' A word is known when ignored for the run, or in the dictionary or the user dictionary as
+        ''' written, or in small letters when it starts with a capital (a sentence start) or is all
+        ''' capitals.
+        ''' </summary>
         Private Function IsKnown(ByVal strWord As String) As Boolean
             If m_ignored.Contains(strWord) Then Return True
-            If userDictionary IsNot Nothing AndAlso userDictionary.Words.Contains(strWord) Then Return True
-            Dim objWords As HashSet(Of String) = Words()
-            ' A word may start a sentence or be written in capitals.
-            Return objWords.Contains(strWord) OrElse objWords.Contains(strWord.ToLowerInvariant()) OrElse
-                objWords.Contains(Char.ToUpper(strWord(0)) & strWord.Substring(1).ToLowerInvariant())
+            strWord = strWord.Replace(ChrW(&H2019), "'"c)
+            Dim strLower As String = strWord.ToLowerInvariant()
+            Dim objForms As New List(Of String) From {strWord}
+            If Char.IsUpper(strWord(0)) AndAlso (strWord.Substring(1) = strLower.Substring(1) OrElse strWord = strWord.ToUpperInvariant()) Then
+                objForms.Add(strLower)
+                objForms.Add(Char.ToUpper(strWord(0)) & strLower.Substring(1))
+            End If
+            For Each strForm As String In objForms
+                If Words().Contains(strForm) OrElse (userDictionary IsNot Nothing AndAlso userDictionary.Words.Contains(strForm)) Then Return True
+            Next
+            Dim intApostrophe As Integer = strWord.IndexOf("'"c)
+            If intApostrophe > 0 AndAlso intApostrophe < strWord.Length - 1 AndAlso (LanguageParser = LanguageType.French OrElse LanguageParser = LanguageType.Italian) Then
+                Return IsKnown(strWord.Substring(0, intApostrophe + 1)) AndAlso IsKnown(strWord.Substring(intApostrophe + 1))
+            End If
+            Return False
         End Function
 
         Private Function Words() As HashSet(Of String)
