@@ -59,7 +59,7 @@ Public Class FEvaluation
 
     Private Sub btnBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBuy.Click
         Try
-            System.Diagnostics.Process.Start("http://www.vendor.example/purchase/product")
+            OpenWebPage("http://www.vendor.example/purchase/product")
         Catch ex As Exception
             MessageBox.Show(ex.ToString)
         End Try

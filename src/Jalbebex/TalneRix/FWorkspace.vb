@@ -967,9 +967,9 @@ Public Class FWorkspace
                 Case "btnStartPage"
                     ShowStartPage()
                 Case "btnOnline"
-                    Diagnostics.Process.Start("http://www.testmaker.example")
+                    OpenWebPage("http://www.testmaker.example")
                 Case "btnForums"
-                    Diagnostics.Process.Start("http://www.testmaker.example/forums")
+                    OpenWebPage("http://www.testmaker.example/forums")
                 Case "btnAbout"
                     objAboutDialog = New FAbout
                     objAboutDialog.ShowDialog(Me)

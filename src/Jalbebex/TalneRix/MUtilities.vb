@@ -1882,6 +1882,15 @@ Module MUtilities
             MessageBox.Show(oException.ToString())
         End Try
     End Function
+    ' Process.Start(url) finds no program for a web address under Mono; there xdg-open hands it
+    ' to the browser.
+    Public Sub OpenWebPage(ByVal strUrl As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", strUrl)
+        Else
+            System.Diagnostics.Process.Start(strUrl)
+        End If
+    End Sub
     'precondition: NONE
     'postcondition : MaskData to be able to catch FONT error
 

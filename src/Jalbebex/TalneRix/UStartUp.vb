@@ -100,7 +100,7 @@ Public Class UStartUp
             proc = "http://www.brightpathlearning.example"
             ' Opens the address through the shell. A failure, such as having no handler for http,
             ' throws and is passed to the exception handler.
-            System.Diagnostics.Process.Start(proc)
+            OpenWebPage(proc)
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
         End Try
@@ -110,7 +110,7 @@ Public Class UStartUp
         Try
             Dim proc As String
             proc = "http://www.brightpathlearning.example/forums"
-            System.Diagnostics.Process.Start(proc)
+            OpenWebPage(proc)
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
         End Try
@@ -122,7 +122,7 @@ Public Class UStartUp
         Try
             Dim proc As String
             proc = "http://www.brightpathlearning.example"
-            System.Diagnostics.Process.Start(proc)
+            OpenWebPage(proc)
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
         End Try
@@ -151,7 +151,7 @@ Public Class UStartUp
         Try
             Dim proc As String
             proc = "http://www.brightpathlearning.example/forums"
-            System.Diagnostics.Process.Start(proc)
+            OpenWebPage(proc)
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
         End Try
