@@ -53,7 +53,8 @@ Public Class AppTests
     End Function
 
     Private Shared Function DontSave(ByVal objForm As Form) As Boolean
-        Return Ui.TextOf(objForm).Contains("save your changes") AndAlso Ui.Press(objForm, "No")
+        ' Mono draws a message box's text itself, so the save prompt is known by its buttons.
+        Return Ui.TextOf(objForm).EndsWith(" Yes No Cancel") AndAlso Ui.Press(objForm, "No")
     End Function
 
     Private Shared Sub ClickLink(ByVal objLink As LinkLabel)
@@ -132,6 +133,7 @@ Public Class AppTests
     <Fact>
     Public Sub ShowStartPageAndItsNewLinkStartATest()
         Dim objWorkspace As FWorkspace = Ui.Workspace()
+        Dim intUnexpected As Integer = Ui.Unexpected.Count
         Ui.Answer = AddressOf DontSave
         Try
             Ui.Run(Sub()
@@ -147,11 +149,13 @@ Public Class AppTests
         Finally
             Ui.Answer = Nothing
         End Try
+        Assert.Empty(Ui.Unexpected.Skip(intUnexpected))
     End Sub
 
     <Fact>
     Public Sub OptionsOkSetsTheBackupTimerAndRedrawsOpenTestsWithTheNewLettering()
         Dim objWorkspace As FWorkspace = Ui.Workspace()
+        Dim intUnexpected As Integer = Ui.Unexpected.Count
         Dim objSettings As CApplicationSettings = objWorkspace.ApplicationSettings
         Dim strLettering As String = objSettings.MultipleChoiceLettering
         Dim intBackup As Integer = objSettings.BackupInterval
@@ -167,11 +171,12 @@ Public Class AppTests
                        objSettings.MultipleChoiceLettering = "Standard"
                        Dim objTest As TestDocument = NewTest(objWorkspace)
                        For intItem As Integer = 1 To 2
-                           Dim objItem As New CItemMultipleChoice With {.Text = "Question " & intItem}
-                           For intChoice As Integer = 0 To 3
-                               objItem.Choices(intChoice).Text = "Choice " & intChoice
+                           objWorkspace.DotNetBarManager.Items("btnAddNewItem").RaiseClick()
+                           Dim objEditor As UItemMultipleChoice = Find(Of UItemMultipleChoice)(objTest)
+                           objEditor.txtQuestion.Text = "Question " & intItem
+                           For Each objChoice As TextBox In {objEditor.txtChoice1, objEditor.txtChoice2, objEditor.txtChoice3, objEditor.txtChoice4}
+                               objChoice.Text = "Choice"
                            Next
-                           objTest.DataItems.Add(objItem)
                        Next
                        objTest.TabControl.SelectedIndex = 1
                        Assert.Equal("Document View", objTest.TabControl.SelectedTab.Title)
@@ -195,7 +200,16 @@ Public Class AppTests
                        objWorkspace.BackupTimer_SetInterval(intBackup)
                    End Sub)
         End Try
+        Assert.Empty(Ui.Unexpected.Skip(intUnexpected))
     End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal objControl As Control) As T
+        For Each objChild As Control In objControl.Controls
+            Dim objFound As T = If(TryCast(objChild, T), Find(Of T)(objChild))
+            If objFound IsNot Nothing Then Return objFound
+        Next
+        Return Nothing
+    End Function
 
     Private Shared Function PngOf(ByVal objImage As Image) As Byte()
         Using objStream As New MemoryStream
@@ -207,6 +221,7 @@ Public Class AppTests
     <Fact>
     Public Sub LargeToolbarButtonsSwitchesTheStandardAndDesignViewToolbars()
         Dim objWorkspace As FWorkspace = Ui.Workspace()
+        Dim intUnexpected As Integer = Ui.Unexpected.Count
         Ui.Answer = AddressOf DontSave
         Try
             Ui.Run(Sub()
@@ -225,6 +240,7 @@ Public Class AppTests
         Finally
             Ui.Answer = Nothing
         End Try
+        Assert.Empty(Ui.Unexpected.Skip(intUnexpected))
     End Sub
 
     <Fact>
