@@ -186,6 +186,9 @@ Namespace Crownwood.DotNetMagic.Controls
 
         Friend Sub PageAdded(ByVal objPage As TabPage)
             objPage.Owner = Me
+            ' The page takes the display area before it is shown, so its contents are laid out
+            ' at their real size (not the page's default one) when their windows are made.
+            objPage.Bounds = DisplayRectangle
             objPage.Dock = DockStyle.Fill
             objPage.Visible = False
             Controls.Add(objPage)

@@ -39,8 +39,8 @@ Module MStartUp
                 strTotal &= strItem & " "
             Next
             If strTotal.Trim <> "" Then
-                ' The trailing space stays in the stored path.
-                [Global].OpenWithFilePath = strTotal
+                ' The separator after the last argument is dropped, so the path names the file.
+                [Global].OpenWithFilePath = strTotal.TrimEnd()
             End If
 
             ' Type initialization failures are reported here; other errors reach the outer
