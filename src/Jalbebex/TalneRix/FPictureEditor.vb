@@ -204,7 +204,7 @@ Public Class FPictureEditor
 			' unconditionally.
 			Dim x As IDataObject
 			x = Clipboard.GetDataObject()
-			If x.GetDataPresent(GetType(Bitmap)) Then
+			If x IsNot Nothing AndAlso x.GetDataPresent(GetType(Bitmap)) Then
 				btnPicEditor7.Enabled = True
 				miPaste.Enabled = True
 			End If
@@ -230,7 +230,7 @@ Public Class FPictureEditor
 		Try
 			If PictureBox.Image IsNot Nothing Then
 				' Passing True keeps the picture on the clipboard after this application exits.
-				Clipboard.SetDataObject(PictureBox.Image, True)
+				Clipboard.SetDataObject(New DataObject(PictureBox.Image), True)
 			End If
 		Catch ex As Exception
 			MExceptionHandler.HandleException(Me.Name, ex)
@@ -240,7 +240,7 @@ Public Class FPictureEditor
 	Private Sub MenuEditPasteOnClick(ByVal obj As Object, ByVal ea As EventArgs)
 		Try
 			Dim dataObject As IDataObject = Clipboard.GetDataObject()
-			If dataObject.GetDataPresent(GetType(Bitmap)) Then
+			If dataObject IsNot Nothing AndAlso dataObject.GetDataPresent(GetType(Bitmap)) Then
 				' A pasted bitmap over 800 on either side is reduced first, so OriginalImage is
 				' the capped picture that resizing scales from.
 				OriginalImage = CType(dataObject.GetData(GetType(Bitmap)), Image)

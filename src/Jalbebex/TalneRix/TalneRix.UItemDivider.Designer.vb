@@ -65,6 +65,7 @@ Namespace Jalbebex.TalneRix
       Me.ToolBar.Name = "ToolBar"
       Me.ToolBar.ShowToolTips = True
       Me.ToolBar.Size = New System.Drawing.Size(24, 26)
+      Me.ToolBar.Wrappable = False
       Me.ToolBar.TabIndex = 1
       '
       'btnHelp

@@ -561,6 +561,7 @@ Partial Class UItemList
         Me.tbPic1.Name = "tbPic1"
         Me.tbPic1.ShowToolTips = True
         Me.tbPic1.Size = New System.Drawing.Size(24, 22)
+        Me.tbPic1.Wrappable = False
         Me.tbPic1.TabIndex = 35
         '
         'btnPicture

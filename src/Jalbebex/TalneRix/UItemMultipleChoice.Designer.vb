@@ -114,6 +114,7 @@ Partial Class UItemMultipleChoice
         Me.tbPic1.Name = "tbPic1"
         Me.tbPic1.ShowToolTips = True
         Me.tbPic1.Size = New System.Drawing.Size(24, 22)
+        Me.tbPic1.Wrappable = False
         Me.tbPic1.TabIndex = 18
         Me.ToolTip1.SetToolTip(Me.tbPic1, "Picture Editor")
         '

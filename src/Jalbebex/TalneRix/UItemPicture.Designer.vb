@@ -155,6 +155,7 @@ Partial Public Class UItemPicture
         Me.tbPic1.Name = "tbPic1"
         Me.tbPic1.ShowToolTips = True
         Me.tbPic1.Size = New System.Drawing.Size(24, 22)
+        Me.tbPic1.Wrappable = False
         Me.tbPic1.TabIndex = 3
         '
         'btnPicture

@@ -237,6 +237,7 @@ Partial Class UItemTrueFalse
         Me.tbPic1.Name = "tbPic1"
         Me.tbPic1.ShowToolTips = True
         Me.tbPic1.Size = New System.Drawing.Size(24, 22)
+        Me.tbPic1.Wrappable = False
         Me.tbPic1.TabIndex = 8
         '
         'btnPicture
