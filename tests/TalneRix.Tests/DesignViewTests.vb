@@ -179,6 +179,10 @@ Public Class DesignViewTests
                      ed.txtQuestion.Text = "The cat sat on the mat."
                      ed.txtQuestion.SelectionStart = 5
                      Raise(ed.txtQuestion, "OnDoubleClick", EventArgs.Empty)
+                     ' Away and back: the next blank is numbered after the stored ones.
+                     Add(t, "Divider")
+                     Menu("btnPreviousItem")
+                     ed = Editor(t)
                      ed.txtQuestion.SelectionStart = ed.txtQuestion.Text.IndexOf("mat")
                      Raise(ed.txtQuestion, "OnDoubleClick", EventArgs.Empty)
                      Assert.Equal("The (1)_______ sat on the (2)_______.", ed.txtQuestion.Text)

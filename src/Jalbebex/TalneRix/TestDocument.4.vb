@@ -658,10 +658,6 @@ Partial Public Class TestDocument
             AddHandler CurrentItem.UpdateItem, AddressOf UpdateItem
             AddHandler CurrentItem.ItemChanged, AddressOf ItemChanged
 
-            ' Values are loaded before the control is added to the panel, so it appears with its
-            ' content already filled in.
-            CurrentItem.SetValues(dataitem)
-
             CurrentItem.Dock = DockStyle.Top
             ' Width is set before adding the control so it lays out at the panel width from the
             ' start.
@@ -673,6 +669,10 @@ Partial Public Class TestDocument
             pnlItemBase.Controls.Clear()
             pnlItemBase.Controls.Add(CurrentItem)
             pnlItemBase.ResumeLayout()
+
+            ' Values are loaded once the editor is in the panel at its width, so that Mono wraps
+            ' the text boxes at that width.
+            CurrentItem.SetValues(dataitem)
 
             ' Focus is only moved when asked, as AddItem does for a new item, so navigation does
             ' not steal focus.

@@ -31,6 +31,8 @@ Partial Public Class UItemFillBlank
             txtQuestion.Text = objItemFillBlank.Text
             txtAnswer.Text = objItemFillBlank.Answer
             Words = objItemFillBlank.Words
+            ' Blanks already made keep their numbers; the next one is numbered after them.
+            m_intEditNumbering = Words.Items.Count
             If Not objItemFillBlank.QuestionImage Is Nothing Then
                 Me.QuestionImage = objItemFillBlank.QuestionImage
                 ' The 56 x 56 thumbnail matches the size of pic1.
