@@ -985,7 +985,7 @@ Partial Class UItemMatching
         Me.lblMatch1.ForeColor = System.Drawing.Color.Red
         Me.lblMatch1.Location = New System.Drawing.Point(106, 90)
         Me.lblMatch1.Name = "lblMatch1"
-        Me.lblMatch1.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch1.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch1.TabIndex = 4
         Me.lblMatch1.Text = "1"
         Me.lblMatch1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1012,7 +1012,7 @@ Partial Class UItemMatching
         Me.lblMatch2.ForeColor = System.Drawing.Color.Red
         Me.lblMatch2.Location = New System.Drawing.Point(106, 118)
         Me.lblMatch2.Name = "lblMatch2"
-        Me.lblMatch2.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch2.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch2.TabIndex = 10
         Me.lblMatch2.Text = "2"
         Me.lblMatch2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1031,7 +1031,7 @@ Partial Class UItemMatching
         Me.lblMatch3.ForeColor = System.Drawing.Color.Red
         Me.lblMatch3.Location = New System.Drawing.Point(106, 146)
         Me.lblMatch3.Name = "lblMatch3"
-        Me.lblMatch3.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch3.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch3.TabIndex = 16
         Me.lblMatch3.Text = "3"
         Me.lblMatch3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1050,7 +1050,7 @@ Partial Class UItemMatching
         Me.lblMatch4.ForeColor = System.Drawing.Color.Red
         Me.lblMatch4.Location = New System.Drawing.Point(106, 174)
         Me.lblMatch4.Name = "lblMatch4"
-        Me.lblMatch4.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch4.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch4.TabIndex = 22
         Me.lblMatch4.Text = "4"
         Me.lblMatch4.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1069,7 +1069,7 @@ Partial Class UItemMatching
         Me.lblMatch5.ForeColor = System.Drawing.Color.Red
         Me.lblMatch5.Location = New System.Drawing.Point(106, 202)
         Me.lblMatch5.Name = "lblMatch5"
-        Me.lblMatch5.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch5.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch5.TabIndex = 28
         Me.lblMatch5.Text = "5"
         Me.lblMatch5.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1088,7 +1088,7 @@ Partial Class UItemMatching
         Me.lblMatch6.ForeColor = System.Drawing.Color.Red
         Me.lblMatch6.Location = New System.Drawing.Point(106, 230)
         Me.lblMatch6.Name = "lblMatch6"
-        Me.lblMatch6.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch6.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch6.TabIndex = 34
         Me.lblMatch6.Text = "6"
         Me.lblMatch6.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1107,7 +1107,7 @@ Partial Class UItemMatching
         Me.lblMatch7.ForeColor = System.Drawing.Color.Red
         Me.lblMatch7.Location = New System.Drawing.Point(106, 258)
         Me.lblMatch7.Name = "lblMatch7"
-        Me.lblMatch7.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch7.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch7.TabIndex = 40
         Me.lblMatch7.Text = "7"
         Me.lblMatch7.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1126,7 +1126,7 @@ Partial Class UItemMatching
         Me.lblMatch8.ForeColor = System.Drawing.Color.Red
         Me.lblMatch8.Location = New System.Drawing.Point(106, 286)
         Me.lblMatch8.Name = "lblMatch8"
-        Me.lblMatch8.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch8.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch8.TabIndex = 46
         Me.lblMatch8.Text = "8"
         Me.lblMatch8.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1145,7 +1145,7 @@ Partial Class UItemMatching
         Me.lblMatch9.ForeColor = System.Drawing.Color.Red
         Me.lblMatch9.Location = New System.Drawing.Point(106, 314)
         Me.lblMatch9.Name = "lblMatch9"
-        Me.lblMatch9.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch9.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch9.TabIndex = 52
         Me.lblMatch9.Text = "9"
         Me.lblMatch9.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1164,7 +1164,7 @@ Partial Class UItemMatching
         Me.lblMatch15.ForeColor = System.Drawing.Color.Red
         Me.lblMatch15.Location = New System.Drawing.Point(106, 482)
         Me.lblMatch15.Name = "lblMatch15"
-        Me.lblMatch15.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch15.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch15.TabIndex = 88
         Me.lblMatch15.Text = "15"
         Me.lblMatch15.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1264,7 +1264,7 @@ Partial Class UItemMatching
         Me.lblMatch14.ForeColor = System.Drawing.Color.Red
         Me.lblMatch14.Location = New System.Drawing.Point(106, 454)
         Me.lblMatch14.Name = "lblMatch14"
-        Me.lblMatch14.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch14.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch14.TabIndex = 82
         Me.lblMatch14.Text = "14"
         Me.lblMatch14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1283,7 +1283,7 @@ Partial Class UItemMatching
         Me.lblMatch13.ForeColor = System.Drawing.Color.Red
         Me.lblMatch13.Location = New System.Drawing.Point(106, 426)
         Me.lblMatch13.Name = "lblMatch13"
-        Me.lblMatch13.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch13.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch13.TabIndex = 76
         Me.lblMatch13.Text = "13"
         Me.lblMatch13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1302,7 +1302,7 @@ Partial Class UItemMatching
         Me.lblMatch12.ForeColor = System.Drawing.Color.Red
         Me.lblMatch12.Location = New System.Drawing.Point(106, 398)
         Me.lblMatch12.Name = "lblMatch12"
-        Me.lblMatch12.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch12.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch12.TabIndex = 70
         Me.lblMatch12.Text = "12"
         Me.lblMatch12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1321,7 +1321,7 @@ Partial Class UItemMatching
         Me.lblMatch11.ForeColor = System.Drawing.Color.Red
         Me.lblMatch11.Location = New System.Drawing.Point(106, 370)
         Me.lblMatch11.Name = "lblMatch11"
-        Me.lblMatch11.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch11.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch11.TabIndex = 64
         Me.lblMatch11.Text = "11"
         Me.lblMatch11.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -1340,7 +1340,7 @@ Partial Class UItemMatching
         Me.lblMatch10.ForeColor = System.Drawing.Color.Red
         Me.lblMatch10.Location = New System.Drawing.Point(106, 342)
         Me.lblMatch10.Name = "lblMatch10"
-        Me.lblMatch10.Size = New System.Drawing.Size(24, 12)
+        Me.lblMatch10.Size = New System.Drawing.Size(24, 14)
         Me.lblMatch10.TabIndex = 58
         Me.lblMatch10.Text = "10"
         Me.lblMatch10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
