@@ -174,7 +174,8 @@ Namespace Crownwood.DotNetMagic.Controls
         Private Sub SelectPage(ByVal objPage As TabPage)
             Dim objOld As TabPage = m_selected
             If objOld IsNot Nothing AndAlso m_pages.IndexOf(objOld) < 0 Then objOld = Nothing
-            RaiseEvent SelectionChanging(Me, objOld, objPage)
+            ' Changing tells that a page is being left, so the first selection raises only Changed.
+            If objOld IsNot Nothing Then RaiseEvent SelectionChanging(Me, objOld, objPage)
             m_selected = objPage
             For Each objOther As TabPage In m_pages
                 objOther.Visible = objOther Is objPage

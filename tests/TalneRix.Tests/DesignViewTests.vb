@@ -54,8 +54,11 @@ Public Class DesignViewTests
         Next
     End Sub
 
+    ''' <summary>Clicks an item of View > Design View, which the user reaches only while both are enabled.</summary>
     Private Shared Sub Menu(ByVal strName As String)
-        MStartUp.Workspace.DotNetBarManager.Items(strName).RaiseClick()
+        Dim objItems = MStartUp.Workspace.DotNetBarManager.Items
+        Assert.True(objItems("btnDesignView").Enabled AndAlso objItems(strName).Enabled, strName)
+        objItems(strName).RaiseClick()
     End Sub
 
     ''' <summary>Clicks button intIndex of an editor's toolbar (0 Update Item, 2 Cut, 3 Copy, 4 Paste, 6 Example).</summary>

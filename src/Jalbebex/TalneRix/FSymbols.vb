@@ -102,7 +102,7 @@ Public Class FSymbols
         Try
             Me.picGrid.Image = New Bitmap(Me.picGrid.Width, _
                                          Me.picGrid.Height, _
-                                         Imaging.PixelFormat.Format24bppRgb)
+                                         Imaging.PixelFormat.Format32bppRgb)
             Dim g As Graphics = Graphics.FromImage(Me.picGrid.Image)
             g.Clear(Color.White)
 
