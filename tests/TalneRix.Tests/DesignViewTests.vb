@@ -48,10 +48,11 @@ Public Class DesignViewTests
         Return CType(objTest.pnlItemBase.Controls(0), UTestItem)
     End Function
 
+    ''' <summary>Clicks a button of the Design View toolbar, which must be enabled for the user.</summary>
     Private Shared Sub Design(ByVal objTest As TestDocument, ByVal strName As String)
-        For Each objItem As BaseItem In objTest.barDesignView.Items
-            If objItem.Name = strName Then objItem.RaiseClick()
-        Next
+        Dim objButton As BaseItem = objTest.barDesignView.Items.Cast(Of BaseItem).Single(Function(i) i.Name = strName)
+        Assert.True(objButton.Enabled, strName)
+        objButton.RaiseClick()
     End Sub
 
     ''' <summary>Clicks an item of View > Design View, which the user reaches only while both are enabled.</summary>
