@@ -8,17 +8,15 @@ Namespace ZallaLor
     Public Class PrintAdjust
 
         ''' <summary>
-        ''' A printer that is not installed is replaced by the default one, and a paper size that the
-        ''' driver reports without its kind is replaced by the printer's own paper of that name.
+        ''' A printer that is not installed is replaced by the default one, and the printer's paper
+        ''' sizes that the driver reports as custom although they bear a standard paper's name (CUPS
+        ''' gives A4 as 826 x 1169, which Mono takes for a custom size) get that paper's kind.
         ''' </summary>
         Public Shared Sub FixPrinterSettings(ByVal settings As PrinterSettings)
             If Not settings.IsValid Then settings.PrinterName = New PrinterSettings().PrinterName
-            Dim objPaper As PaperSize = settings.DefaultPageSettings.PaperSize
-            If objPaper Is Nothing Then Exit Sub
-            For Each objInstalled As PaperSize In settings.PaperSizes
-                If objInstalled.PaperName = objPaper.PaperName Then
-                    settings.DefaultPageSettings.PaperSize = objInstalled
-                    Exit For
+            For Each objPaper As PaperSize In settings.PaperSizes
+                If objPaper.Kind = PaperKind.Custom AndAlso [Enum].IsDefined(GetType(PaperKind), objPaper.PaperName) Then
+                    objPaper.RawKind = CInt([Enum].Parse(GetType(PaperKind), objPaper.PaperName))
                 End If
             Next
         End Sub

@@ -643,8 +643,9 @@ Namespace Jalbebex.TalneRix
                 End Try
 
                 PageSetupDialog.Document = PrintDoc
-                'If necessary, convert values from inches to centimeters.
-                If RegionInfo.CurrentRegion.IsMetric = True Then
+                'If necessary, convert values from inches to centimeters (Mono's dialog converts
+                'them itself).
+                If RegionInfo.CurrentRegion.IsMetric = True AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                     PageSetupDialog.PageSettings.Margins.Top = CInt(PageSetupDialog.PageSettings.Margins.Top * 2.54)
                     PageSetupDialog.PageSettings.Margins.Bottom = _
                         CInt(PageSetupDialog.PageSettings.Margins.Bottom * 2.54)
@@ -672,15 +673,15 @@ Namespace Jalbebex.TalneRix
                         Properties.MarginsTop = PageSetupDialog.PageSettings.Margins.Top
                         Properties.MarginsLeft = PageSetupDialog.PageSettings.Margins.Left
                         Properties.MarginsRight = PageSetupDialog.PageSettings.Margins.Right
-                        ' Bounds already reflects the orientation, so BuildView can use it
-                        ' directly.
-                        Properties.BoundsWidth = PageSetupDialog.PageSettings.Bounds.Width
-                        Properties.BoundsHeight = PageSetupDialog.PageSettings.Bounds.Height
+                        ' Bounds are the paper in the chosen orientation (Mono's PageSettings.Bounds
+                        ' leaves out the margins, so they are taken from the paper).
+                        Properties.BoundsWidth = If(Properties.Landscape, Properties.PaperHeight, Properties.PaperWidth)
+                        Properties.BoundsHeight = If(Properties.Landscape, Properties.PaperWidth, Properties.PaperHeight)
 
                     End If
                 Else
                     'The "Cancel" button was clicked. Convert values back to inches.
-                    If RegionInfo.CurrentRegion.IsMetric = True Then
+                    If RegionInfo.CurrentRegion.IsMetric = True AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                         PageSetupDialog.PageSettings.Margins.Top = CInt(PageSetupDialog.PageSettings.Margins.Top / 2.54)
                         PageSetupDialog.PageSettings.Margins.Bottom = _
                             CInt(PageSetupDialog.PageSettings.Margins.Bottom / 2.54)
@@ -779,6 +780,9 @@ Namespace Jalbebex.TalneRix
                 Dim intTopMargin As Integer
                 intLeftMargin = e.PageSettings.Margins.Left
                 intTopMargin = e.PageSettings.Margins.Top
+                ' Mono's printer Graphics ignores OriginAtMargins and places text in points whatever
+                ' the PageUnit, so there it draws in points scaled to hundredths of an inch from the margins.
+                If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * intLeftMargin, 0.72F * intTopMargin)
                 ' Printing draws at scale 1. The screen preview uses PageZoom instead.
                 Pages.Item(m_PrintPageCount).Draw(e.Graphics, 1, m_blnKeyPrint, intLeftMargin, intTopMargin, True)
 

@@ -815,8 +815,8 @@ StopItAlready:
             ' In metric regions the margins are scaled by 2.54 before the dialog opens and scaled
             ' back only on Cancel. A 100 margin becomes 254 and returns as 100; because the
             ' rounding error shrinks by 2.54 on the way back, the round trip restores the same
-            ' integer.
-            If System.Globalization.RegionInfo.CurrentRegion.IsMetric Then
+            ' integer. Mono's dialog converts the margins itself, so there they are left as they are.
+            If System.Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                 PageSetupDialog.PageSettings.Margins.Top *= 2.54
                 PageSetupDialog.PageSettings.Margins.Bottom *= 2.54
                 PageSetupDialog.PageSettings.Margins.Left *= 2.54
@@ -840,12 +840,12 @@ StopItAlready:
                 Properties.MarginsTop = PageSetupDialog.PageSettings.Margins.Top
                 Properties.MarginsLeft = PageSetupDialog.PageSettings.Margins.Left
                 Properties.MarginsRight = PageSetupDialog.PageSettings.Margins.Right
-                ' Bounds follow the chosen orientation, so width and height are already swapped
-                ' for landscape.
-                Properties.BoundsWidth = PageSetupDialog.PageSettings.Bounds.Width
-                Properties.BoundsHeight = PageSetupDialog.PageSettings.Bounds.Height
+                ' Bounds are the paper in the chosen orientation (Mono's PageSettings.Bounds leaves
+                ' out the margins, so they are taken from the paper).
+                Properties.BoundsWidth = If(Properties.Landscape, Properties.PaperHeight, Properties.PaperWidth)
+                Properties.BoundsHeight = If(Properties.Landscape, Properties.PaperWidth, Properties.PaperHeight)
             Else
-                If System.Globalization.RegionInfo.CurrentRegion.IsMetric Then
+                If System.Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                     PageSetupDialog.PageSettings.Margins.Top = PageSetupDialog.PageSettings.Margins.Top / 2.54
                     PageSetupDialog.PageSettings.Margins.Bottom = PageSetupDialog.PageSettings.Margins.Bottom / 2.54
                     PageSetupDialog.PageSettings.Margins.Left = PageSetupDialog.PageSettings.Margins.Left / 2.54
@@ -932,6 +932,9 @@ StopItAlready:
 
             Dim intMargin As Integer = e.PageSettings.Margins.Left
             Dim intTop As Integer = e.PageSettings.Margins.Top
+            ' Mono's printer Graphics ignores OriginAtMargins and places text in points whatever the
+            ' PageUnit, so there it draws in points scaled to hundredths of an inch from the margins.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then e.Graphics.PageUnit = GraphicsUnit.Point : e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * intMargin, 0.72F * intTop)
             Pages.Item(m_PrintPageCount).Draw(e.Graphics, 1, m_blnKeyPrint, intMargin, intTop, True)
             If m_blnEvenOrOddPages Then
                 m_PrintPageCount += 2
