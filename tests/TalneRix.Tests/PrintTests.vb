@@ -167,6 +167,7 @@ Public Class PrintTests
                    ClickMenu("btnSetupAnswerSheet")
                    Assert.Equal("Page Setup", strRefusal)
                    Assert.Equal("Letter", objTest.AnswerSheet.Properties.PaperName)
+                   Assert.NotEqual("8x10", objTest.AnswerSheet.PrintDoc.DefaultPageSettings.PaperSize.PaperName)
                    ClickMenu("btnSetupAnswerSheet")
                    With objTest.AnswerSheet.Properties
                        Assert.Equal("A4", .PaperName)

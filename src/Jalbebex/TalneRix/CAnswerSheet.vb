@@ -643,6 +643,7 @@ Namespace Jalbebex.TalneRix
                 End Try
 
                 PageSetupDialog.Document = PrintDoc
+                Dim objPrevious As PageSettings = CType(PrintDoc.DefaultPageSettings.Clone(), PageSettings)
                 'If necessary, convert values from inches to centimeters (Mono's dialog converts
                 'them itself).
                 If RegionInfo.CurrentRegion.IsMetric = True AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
@@ -654,9 +655,10 @@ Namespace Jalbebex.TalneRix
                 End If
 
                 If PageSetupDialog.ShowDialog = DialogResult.OK Then
-                    ' A custom paper size is rejected, and PrintDoc and Properties are left as
-                    ' they were.
+                    ' A custom paper size is rejected, and PrintDoc (which the dialog has changed)
+                    ' and Properties are left as they were.
                     If PageSetupDialog.PageSettings.PaperSize.Kind = Printing.PaperKind.Custom Then
+                        PrintDoc.DefaultPageSettings = objPrevious
                         MessageBox.Show("The selected paper size is not supported.", _
                                          "Page Setup", _
                                          MessageBoxButtons.OK, _

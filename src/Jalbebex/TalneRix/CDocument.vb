@@ -812,6 +812,7 @@ StopItAlready:
             End Try
 
             PageSetupDialog.Document = PrintDoc
+            Dim objPrevious As PageSettings = CType(PrintDoc.DefaultPageSettings.Clone(), PageSettings)
             ' In metric regions the margins are scaled by 2.54 before the dialog opens and scaled
             ' back only on Cancel. A 100 margin becomes 254 and returns as 100; because the
             ' rounding error shrinks by 2.54 on the way back, the round trip restores the same
@@ -823,9 +824,10 @@ StopItAlready:
                 PageSetupDialog.PageSettings.Margins.Right *= 2.54
             End If
             If PageSetupDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Custom paper sizes are refused before anything is stored, so PrintDoc and
-                ' Properties keep their previous settings.
+                ' Custom paper sizes are refused before anything is stored, so PrintDoc (which the
+                ' dialog has changed) gets its previous settings back and Properties keep theirs.
                 If PageSetupDialog.PageSettings.PaperSize.Kind = Printing.PaperKind.Custom Then
+                    PrintDoc.DefaultPageSettings = objPrevious
                     MessageBox.Show("The selected paper size is not supported.", "Page Setup", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 End If
