@@ -66,20 +66,27 @@ Public Class PrintTests
         If TypeOf objField Is ButtonBase Then CObj(objField).Checked = True Else objField.Text = strValue
     End Sub
 
+    Private Shared Sub SetFields(ByVal objForm As Form, ByVal fields() As String)
+        For i As Integer = 0 To fields.Length - 1 Step 2
+            SetField(objForm, fields(i), fields(i + 1))
+        Next
+    End Sub
+
     ''' <summary>
-    ''' Runs the action, answering the print dialog with the given fields and Print, and returns the
-    ''' pages' text of each PDF the jobs made, in job order: the text within the 1-inch margins of A4.
+    ''' Runs the action, answering the print dialog (unless the caller does) with the given fields and
+    ''' Print, and returns the pages' text of each PDF the jobs made, in job order: the text within the
+    ''' 1-inch margins of A4.
     ''' </summary>
     Private Shared Function Printed(ByVal intJobs As Integer, ByVal action As Action, ParamArray fields() As String) As List(Of String())
         Dim strDir As String = (From l In File.ReadAllLines("/etc/passwd") Where l.StartsWith(Environment.UserName & ":")).First().Split(":"c)(5) & "/PDF"
         Dim objBefore As String() = If(Directory.Exists(strDir), Directory.GetFiles(strDir, "*.pdf"), New String() {})
-        Ui.Answer = Function(f)
-                        If Not f.Text.StartsWith("Print ") Then Return False
-                        For i As Integer = 0 To fields.Length - 1 Step 2
-                            SetField(f, fields(i), fields(i + 1))
-                        Next
-                        Return Ui.Press(f, "Print")
-                    End Function
+        If Ui.Answer Is Nothing Then
+            Ui.Answer = Function(f)
+                            If Not f.Text.StartsWith("Print ") Then Return False
+                            SetFields(f, fields)
+                            Return Ui.Press(f, "Print")
+                        End Function
+        End If
         Ui.Run(action)
         Ui.Answer = Nothing
         Dim objPdfs As New List(Of String())
@@ -227,6 +234,32 @@ Public Class PrintTests
                                                    strRange, "", "txtFromPage", strFrom, "txtToPage", strTo, "updnTests", strTests, "updnKeys", strKeys, "chkCollate", "")
         CloseTest()
         Assert.Equal(objExpected, objPdfs.Select(Function(p) String.Join(" ", Numbers(p))).ToList())
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub PrintRangeBeyondTheLastPageIsRefusedAndTheDialogStaysOpen()
+        Dim objTo As New Queue(Of String)({"9", "3"})
+        Dim strWarning As String = Nothing
+        Ui.Answer = Function(f)
+                        If TypeOf f Is FPrint Then
+                            SetFields(f, {"optPages", "", "txtFromPage", "2", "txtToPage", objTo.Dequeue(), "updnKeys", "0"})
+                            f.BeginInvoke(Sub() Ui.Press(f, "Print")) ' outside the answering timer, which must answer the warning
+                            Return True
+                        End If
+                        strWarning = f.Text
+                        For Each objPrint As FPrint In Application.OpenForms.OfType(Of FPrint)()
+                            objPrint.BeginInvoke(Sub() objPrint.Tag = Nothing) ' answered again after the warning
+                        Next
+                        Return Ui.Press(f, "OK")
+                    End Function
+        Dim objPdfs As List(Of String()) = Printed(1, Sub()
+                                                          NewTest()
+                                                          ClickMenu("btnPrintDocument")
+                                                      End Sub)
+        CloseTest()
+        Assert.Equal("Print", strWarning)
+        Assert.Equal({"2 3"}, objPdfs.Select(Function(p) String.Join(" ", Numbers(p))))
         Assert.Empty(Ui.Unexpected)
     End Sub
 

@@ -90,7 +90,6 @@ Partial Class FPrint
         '
         'btnPrint
         '
-        Me.btnPrint.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.btnPrint.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.btnPrint.Location = New System.Drawing.Point(286, 224)
         Me.btnPrint.Name = "btnPrint"

@@ -222,9 +222,9 @@ Public Class FPrint
 
                     If (FromPage < MinimumPage) Or (FromPage > MaximumPage) Or (ToPage < MinimumPage) Or (ToPage > MaximumPage) Then
                         MessageBox.Show("This value is not within the page range. Enter a value between " & MinimumPage & " and " & MaximumPage & ".", "Print", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                        ' The button's DialogResult of OK is already applied when Click runs, so
-                        ' resetting it to None is what keeps the dialog open for the user to
-                        ' correct the range.
+                        ' The dialog stays open for the user to correct the range: only the end of
+                        ' this handler sets OK (a button DialogResult of OK would close it under Mono
+                        ' even when reset to None here).
                         DialogResult = DialogResult.None
                         Exit Sub
                     End If
