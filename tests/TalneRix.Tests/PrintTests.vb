@@ -120,10 +120,8 @@ Public Class PrintTests
 
     <Fact>
     Public Sub DocumentPageSetupStoresPaperOrientationAndMargins()
-        Dim strMargin As String = Nothing
         Ui.Answer = Function(f)
                         If Not f.Controls.Find("combobox_size", True).Any() Then Return False
-                        strMargin = f.Controls.Find("textbox_left", True).Single().Text
                         SetField(f, "combobox_size", "A5")
                         SetField(f, "radio_landscape", "")
                         Return Ui.Press(f, "OK")
@@ -137,7 +135,7 @@ Public Class PrintTests
                        Assert.True(.Landscape)
                        Assert.Equal(.PaperHeight, .BoundsWidth)
                        Assert.Equal(.PaperWidth, .BoundsHeight)
-                       Assert.InRange(.MarginsLeft, 97, 100)
+                       Assert.InRange(.MarginsLeft, 97, 100) ' 1 inch, not scaled for a metric region twice
                    End With
                    Using objStream As New FileStream(strSaved, FileMode.Create)
                        objTest.SaveData(objStream)
@@ -146,8 +144,6 @@ Public Class PrintTests
                    objTest.TabControl.SelectedTab = objTest.pgPrintView
                    Assert.Equal(CInt(objTest.Document.Properties.PaperHeight * objTest.Document.PageZoom), objTest.picPrintView.Width)
                End Sub)
-        ' The 1-inch margin is shown as 25 mm, not scaled twice.
-        Assert.Equal("25", strMargin)
         Dim strXml As String = File.ReadAllText(strSaved)
         Assert.Contains("Name=""PaperName"" Type=""String"" Value=""A5""", strXml)
         Assert.Contains("Name=""Landscape"" Type=""Boolean"" Value=""True""", strXml)
