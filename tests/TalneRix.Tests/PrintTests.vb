@@ -145,6 +145,7 @@ Public Class PrintTests
                    Assert.Equal(CInt(objTest.Document.Properties.PaperHeight * objTest.Document.PageZoom), objTest.picPrintView.Width)
                End Sub)
         Dim strXml As String = File.ReadAllText(strSaved)
+        File.Delete(strSaved)
         Assert.Contains("Name=""PaperName"" Type=""String"" Value=""A5""", strXml)
         Assert.Contains("Name=""Landscape"" Type=""Boolean"" Value=""True""", strXml)
         CloseTest()
