@@ -321,6 +321,14 @@ Public Class DesignViewTests
                      EditPicture(ed, strFile, "btnInsert", "btnIncreaseSize")
                      Assert.Equal(New Size(220, 110), ed.Picture.Size)
                      Assert.NotNull(ed.pic1.Image)
+                     Tool(ed, 0)
+                     ' The resized picture goes into the saved test as a PNG.
+                     Dim strPath As String = IO.Path.GetTempFileName()
+                     Using objStream As New IO.FileStream(strPath, IO.FileMode.Create)
+                         Assert.True(t.SaveData(objStream))
+                     End Using
+                     Assert.Contains("<Picture>iVBOR", IO.File.ReadAllText(strPath))
+                     IO.File.Delete(strPath)
                      ' Cut Image then Paste Image puts the same picture back through the clipboard.
                      EditPicture(ed, Nothing, "btnCutImage", "btnPasteImage")
                      Tool(ed, 0)

@@ -286,6 +286,8 @@ Public Class FPictureEditor
 				Me.ImageWidth = Me.ImageWidth - CInt(Me.ImageWidth * 0.1)
 				Me.ImageHeight = Me.ImageHeight - CInt(Me.ImageHeight * 0.1)
 				bm = New Bitmap(OriginalImage, ImageWidth, ImageHeight)
+				' Mono gives a new bitmap no resolution, which saving the picture divides by.
+				bm.SetResolution(OriginalImage.HorizontalResolution, OriginalImage.VerticalResolution)
 				PictureBox.Image = bm
 			End If
 			EnableDisableToolbarButtons()
@@ -304,6 +306,8 @@ Public Class FPictureEditor
 				Me.ImageWidth = Me.ImageWidth + CInt(Me.ImageWidth * 0.1)
 				Me.ImageHeight = Me.ImageHeight + CInt(Me.ImageHeight * 0.1)
 				bm = New Bitmap(OriginalImage, ImageWidth, ImageHeight)
+				' Mono gives a new bitmap no resolution, which saving the picture divides by.
+				bm.SetResolution(OriginalImage.HorizontalResolution, OriginalImage.VerticalResolution)
 				PictureBox.Image = bm
 			End If
 			EnableDisableToolbarButtons()
@@ -367,6 +371,7 @@ Public Class FPictureEditor
 				newWidth = CInt((800 / oldImage.Height) * oldImage.Width)
 			End If
 			Dim newImage As New Bitmap(newWidth, newHeight)
+			newImage.SetResolution(oldImage.HorizontalResolution, oldImage.VerticalResolution)
 			Dim oldRect As New RectangleF(0, 0, oldImage.Width, oldImage.Height)
 			Dim newRect As New RectangleF(0, 0, newWidth, newHeight)
 			Dim g As Graphics = Graphics.FromImage(newImage)
