@@ -83,12 +83,6 @@ Namespace DevComponents.DotNetBar
             End If
             Return index
         End Function
-
-        Friend ReadOnly Property Items() As IEnumerable
-            Get
-                Return List
-            End Get
-        End Property
     End Class
 
     ''' <summary>Items registered with the manager, found by name.</summary>
@@ -264,7 +258,7 @@ Namespace DevComponents.DotNetBar
 
         Friend Iterator Function SelfAndDescendants() As IEnumerable(Of BaseItem)
             Yield Me
-            For Each objChild As BaseItem In m_subItems.Items
+            For Each objChild As BaseItem In m_subItems
                 For Each objItem As BaseItem In objChild.SelfAndDescendants()
                     Yield objItem
                 Next
@@ -285,7 +279,7 @@ Namespace DevComponents.DotNetBar
                                           If m_subItems.Count = 0 Then RaiseClick()
                                       End Sub
             Views.Add(objView)
-            For Each objChild As BaseItem In m_subItems.Items
+            For Each objChild As BaseItem In m_subItems
                 AddChildView(DirectCast(objView, ToolStripDropDownItem), objChild)
             Next
             UpdateView(objView)
@@ -608,7 +602,7 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         Friend Iterator Function AllItems() As IEnumerable(Of BaseItem)
-            For Each objItem As BaseItem In m_items.Items
+            For Each objItem As BaseItem In m_items
                 For Each objDescendant As BaseItem In objItem.SelfAndDescendants()
                     Yield objDescendant
                 Next
