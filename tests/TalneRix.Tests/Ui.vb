@@ -13,6 +13,8 @@ Public Module Ui
     Private s_invoker As Control
     Private ReadOnly s_ready As New ManualResetEvent(False)
     Private s_workspace As FWorkspace
+    ''' <summary>Why the UI thread cannot be used: it did not start, or it stopped answering.</summary>
+    Private s_failure As Exception
 
     ''' <summary>Answers the next modal dialogs; returns False to leave one to the default handling.</summary>
     Public Answer As Func(Of Form, Boolean)
@@ -20,22 +22,30 @@ Public Module Ui
     Public ReadOnly Unexpected As New List(Of String)
 
     Private Sub EnsureThread()
+        If s_failure IsNot Nothing Then Throw New InvalidOperationException("The UI thread cannot be used.", s_failure)
         If s_invoker IsNot Nothing Then Exit Sub
         Dim objThread As New Thread(AddressOf Loop_)
         objThread.SetApartmentState(ApartmentState.STA)
         objThread.IsBackground = True
         objThread.Start()
         s_ready.WaitOne()
+        If s_invoker Is Nothing Then Throw New InvalidOperationException("The UI thread did not start.", s_failure)
     End Sub
 
     Private Sub Loop_()
-        Dim objInvoker As New Control
-        objInvoker.CreateControl()
-        Dim objTimer As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler objTimer.Tick, AddressOf AnswerDialogs
-        objTimer.Start()
-        s_invoker = objInvoker
-        s_ready.Set()
+        Try
+            Dim objInvoker As New Control
+            objInvoker.CreateControl()
+            Dim objTimer As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler objTimer.Tick, AddressOf AnswerDialogs
+            objTimer.Start()
+            s_invoker = objInvoker
+        Catch ex As Exception
+            s_failure = ex
+            Exit Sub
+        Finally
+            s_ready.Set()
+        End Try
         Application.Run()
     End Sub
 
@@ -76,13 +86,20 @@ Public Module Ui
     Public Sub Run(ByVal action As Action)
         EnsureThread()
         Dim objError As Exception = Nothing
-        s_invoker.Invoke(New MethodInvoker(Sub()
-                                               Try
-                                                   action()
-                                               Catch ex As Exception
-                                                   objError = ex
-                                               End Try
-                                           End Sub))
+        Dim objWork As New MethodInvoker(Sub()
+                                             Try
+                                                 action()
+                                             Catch ex As Exception
+                                                 objError = ex
+                                             End Try
+                                         End Sub)
+        If Not s_invoker.InvokeRequired Then
+            objWork()
+        ElseIf Not s_invoker.BeginInvoke(objWork).AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(2)) Then
+            ' A UI thread that hangs fails this test and the rest at once, instead of the whole run.
+            s_failure = New TimeoutException("The UI thread has not answered for two minutes.")
+            Throw s_failure
+        End If
         If objError IsNot Nothing Then Throw New Exception(objError.Message, objError)
     End Sub
 
