@@ -585,6 +585,8 @@ Namespace DevComponents.DotNetBar
 
         Public Sub RecalcSize()
             If m_strip Is Nothing Then Exit Sub
+            ' Mono lays out a strip's items again only when asked, so new images and texts land in place.
+            m_strip.PerformLayout()
             If Dock <> DockStyle.Fill Then Height = m_strip.PreferredSize.Height
             If Manager IsNot Nothing Then Manager.RecalcLayout()
         End Sub
