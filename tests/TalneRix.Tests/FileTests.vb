@@ -246,7 +246,10 @@ Public Class FileTests
         Dim abytKept() As Byte = If(File.Exists(strSettings), File.ReadAllBytes(strSettings), Nothing)
         Try
             Click("btnNew")
-            Ui.Run(Sub() Current().Document.Properties.Columns = "2")
+            Ui.Run(Sub()
+                       Current().Document.Properties.Columns = "2"
+                       Current().Document.Properties.Marks.MarksAlignment = "Right"
+                   End Sub)
             Click("btnSaveSettings")
             Click("btnNew")
             Dim objOther As TestDocument = Current()
@@ -255,6 +258,7 @@ Public Class FileTests
             Click("btnApplySettings")
 
             Assert.Equal("2", objOther.Document.Properties.Columns)
+            Assert.Equal("Right", objOther.Document.Properties.Marks.MarksAlignment)
             CloseSelected("No")
             CloseSelected("No")
         Finally

@@ -139,6 +139,13 @@ Public Class ViewTests
                         Assert.Equal(0, RedPixels(t.picPrintView))
                         Click("btnDocViewKey")
                         Assert.True(RedPixels(t.picPrintView) > 20)
+                        ' A name that is no colour is refused, so the key keeps its colour; a known name is taken.
+                        t.Document.Properties.KeyColor = "Blurple"
+                        Assert.Equal("Red", t.Document.Properties.KeyColor)
+                        Assert.True(RedPixels(t.picPrintView) > 20)
+                        t.Document.Properties.KeyColor = "SteelBlue"
+                        Assert.Equal(0, RedPixels(t.picPrintView))
+                        t.Document.Properties.KeyColor = "Red"
                         Click("btnDocViewKey")
                         Assert.Equal(0, RedPixels(t.picPrintView))
 

@@ -805,7 +805,7 @@ Module MUtilities
 
                 Dim colorThrowAway As Color = Color.FromArgb(intAlpha, intGreen, intRed, intBlue)
             Else
-                Dim colorThrowAway As Color = Color.FromName(strColor)
+                If Not Color.FromName(strColor).IsKnownColor Then Return False
             End If
             Return True
         Catch oException As Exception

@@ -65,6 +65,10 @@ Partial Public Class TestDocument
                 If nodeiterator.Count > 0 Then
                     Document.ReadFooterProperties(nodeiterator)
                 End If
+                nodeiterator = xnavigator.SelectDescendants("MarksProperties", "http://www.zallalor.com", True)
+                If nodeiterator.Count > 0 Then
+                    Document.ReadMarksProperties(nodeiterator)
+                End If
                 nodeiterator = xnavigator.SelectDescendants("AnswerSheetProperties", "http://www.zallalor.com", True)
                 If nodeiterator.Count > 0 Then
                     AnswerSheet.ReadProperties(nodeiterator)
