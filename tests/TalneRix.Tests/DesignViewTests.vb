@@ -235,6 +235,25 @@ Public Class DesignViewTests
     End Sub
 
     <Fact>
+    Public Sub MatchingRowTwelveCountsAsAnEdit()
+        WithTest(Sub(t)
+                     Dim ed As UItemMatching = Add(t, "Matching")
+                     ed.txtLeft1.Text = "dog"
+                     ed.txtRight1.Text = "bark"
+                     t.TabControl.SelectedTab = t.pgPrintView
+                     Dim objImage As Image = t.picPrintView.Image
+                     t.TabControl.SelectedTab = t.pgEditView
+                     ed.txtLeft12.Text = "owl"
+                     ed.txtRight12.Text = "hoot"
+                     t.TabControl.SelectedTab = t.pgPrintView
+                     Assert.NotSame(objImage, t.picPrintView.Image)
+                     Dim it As CItemMatching = t.DataItems.Item(0)
+                     Assert.Equal("owl", it.LeftColumn(11))
+                     Assert.Equal("hoot", it.RightColumn(11))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OrderEditorStoresAndShowsItsElements()
         WithTest(Sub(t)
                      Dim ed As UItemOrder = Add(t, "Order")

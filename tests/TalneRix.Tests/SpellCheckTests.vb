@@ -31,6 +31,12 @@ Public Class SpellCheckTests
                             Dim objChecker As RapidSpellChecker = MStartUp.Workspace.SpellChecker
                             m_shown.Add(dlgSpell.txtCheck.Text.Substring(objChecker.currentBadWordStart, objChecker.currentBadWordEnd - objChecker.currentBadWordStart))
                             Dim strAction As String = If(objActions.Count > 0, objActions.Dequeue(), "Cancel")
+                            If strAction.StartsWith("Resume:") Then
+                                ' What a key press in the text does, then Resume.
+                                dlgSpell.txtCheck.Text = strAction.Substring(7)
+                                dlgSpell.btnResume.Enabled = True
+                                strAction = "Resume"
+                            End If
                             If strAction.StartsWith("Change:") Then
                                 dlgSpell.lstSuggestions.SelectedItem = strAction.Substring(7)
                                 strAction = "Change"
@@ -106,6 +112,19 @@ Public Class SpellCheckTests
             AnswerWith("Change:The", "Change:planet", "Ignore Once", "Change:the")
             Assert.Equal("The planet is teh one, not the other.", CheckInNewRun("Teh plannet is teh one, not teh other."))
             Assert.Equal({"Teh", "plannet", "teh", "teh"}, m_shown)
+        Finally
+            Ui.Answer = Nothing
+        End Try
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub HelpKeepsTheDialogAndResumeChecksTheEditedTextFromItsStart()
+        Ui.Workspace()
+        Try
+            AnswerWith("Help", "Resume:Name the gretest ocean on Eath.", "Change:greatest", "Change:Earth")
+            Assert.Equal("Name the greatest ocean on Earth.", CheckInNewRun("Nmae the ocean."))
+            Assert.Equal({"Nmae", "Nmae", "gretest", "Eath"}, m_shown)
         Finally
             Ui.Answer = Nothing
         End Try

@@ -109,7 +109,6 @@ Partial Class FSpellCheck
     '
     'btnResume
     '
-    Me.btnResume.DialogResult = System.Windows.Forms.DialogResult.Cancel
     Me.btnResume.Enabled = False
     Me.btnResume.FlatStyle = System.Windows.Forms.FlatStyle.System
     Me.btnResume.Location = New System.Drawing.Point(330, 136)
@@ -156,7 +155,6 @@ Partial Class FSpellCheck
     '
     'btnHelp
     '
-    Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.Cancel
     Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
     Me.btnHelp.Location = New System.Drawing.Point(343, 242)
     Me.btnHelp.Name = "btnHelp"

@@ -471,7 +471,6 @@ Public Class FSpellCheck
       ' Restarts from offset 0 because edits may have moved or corrected earlier words.
       mintStartPosition = 0
       CheckString()
-      Me.DialogResult = DialogResult.OK
     Catch ex As Exception
       MExceptionHandler.HandleException(Me.Name, ex)
     End Try

@@ -108,6 +108,8 @@ Public Class UItemMatching
     Private Sub txtItem_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtQuestion.TextChanged, txtLeft1.TextChanged, txtLeft2.TextChanged, _
                                             txtLeft3.TextChanged, txtLeft4.TextChanged, txtLeft5.TextChanged, txtLeft6.TextChanged, _
                                             txtLeft7.TextChanged, txtLeft8.TextChanged, txtLeft9.TextChanged, _
+                                            txtLeft10.TextChanged, txtLeft11.TextChanged, txtLeft12.TextChanged, txtLeft13.TextChanged, txtLeft14.TextChanged, _
+                                            txtRight10.TextChanged, txtRight11.TextChanged, txtRight12.TextChanged, txtRight13.TextChanged, txtRight14.TextChanged, _
                                             txtLeft15.TextChanged, txtRight9.TextChanged, _
                                             txtRight8.TextChanged, txtRight7.TextChanged, txtRight6.TextChanged, txtRight5.TextChanged, _
                                             txtRight4.TextChanged, txtRight3.TextChanged, txtRight2.TextChanged, txtRight1.TextChanged, _
@@ -120,6 +122,8 @@ Public Class UItemMatching
                         txtQuestion.GotFocus, txtRight15.GotFocus, txtLeft1.GotFocus, txtLeft2.GotFocus, _
                         txtLeft3.GotFocus, txtLeft4.GotFocus, txtLeft5.GotFocus, txtLeft6.GotFocus, _
                         txtLeft7.GotFocus, txtLeft8.GotFocus, txtLeft9.GotFocus, _
+                        txtLeft10.GotFocus, txtLeft11.GotFocus, txtLeft12.GotFocus, txtLeft13.GotFocus, txtLeft14.GotFocus, txtLeft15.GotFocus, _
+                        txtRight10.GotFocus, txtRight11.GotFocus, txtRight12.GotFocus, txtRight13.GotFocus, txtRight14.GotFocus, _
                         txtRight9.GotFocus, _
                         txtRight8.GotFocus, txtRight7.GotFocus, txtRight6.GotFocus, txtRight5.GotFocus, _
                         txtRight4.GotFocus, txtRight3.GotFocus, txtRight2.GotFocus, txtRight1.GotFocus
