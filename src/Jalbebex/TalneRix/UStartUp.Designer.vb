@@ -192,29 +192,29 @@ Partial Class UStartUp
         '
         'lnkForums
         '
+        Me.lnkForums.AutoSize = True
         Me.lnkForums.BackColor = System.Drawing.Color.Transparent
         Me.lnkForums.LinkBehavior = System.Windows.Forms.LinkBehavior.NeverUnderline
         Me.lnkForums.LinkColor = System.Drawing.Color.SteelBlue
-        Me.lnkForums.Location = New System.Drawing.Point(164, 401)
+        Me.lnkForums.Location = New System.Drawing.Point(178, 401)
         Me.lnkForums.Name = "lnkForums"
-        Me.lnkForums.Size = New System.Drawing.Size(132, 32)
+        Me.lnkForums.Size = New System.Drawing.Size(104, 13)
         Me.lnkForums.TabIndex = 12
         Me.lnkForums.TabStop = True
         Me.lnkForums.Text = "Community Forums"
-        Me.lnkForums.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'lnkWebsite
         '
+        Me.lnkWebsite.AutoSize = True
         Me.lnkWebsite.BackColor = System.Drawing.Color.Transparent
         Me.lnkWebsite.LinkBehavior = System.Windows.Forms.LinkBehavior.NeverUnderline
         Me.lnkWebsite.LinkColor = System.Drawing.Color.SteelBlue
-        Me.lnkWebsite.Location = New System.Drawing.Point(37, 401)
+        Me.lnkWebsite.Location = New System.Drawing.Point(68, 401)
         Me.lnkWebsite.Name = "lnkWebsite"
-        Me.lnkWebsite.Size = New System.Drawing.Size(106, 19)
+        Me.lnkWebsite.Size = New System.Drawing.Size(45, 13)
         Me.lnkWebsite.TabIndex = 11
         Me.lnkWebsite.TabStop = True
         Me.lnkWebsite.Text = "Website"
-        Me.lnkWebsite.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'pnlLine1
         '
