@@ -587,7 +587,12 @@ Namespace DevComponents.DotNetBar
             If m_strip Is Nothing Then Exit Sub
             ' Mono lays out a strip's items again only when asked, so new images and texts land in place.
             m_strip.PerformLayout()
-            If Dock <> DockStyle.Fill Then Height = m_strip.PreferredSize.Height
+            ' Mono keeps a strip's preferred height at its default whatever its items' images need.
+            Dim intHeight As Integer = m_strip.PreferredSize.Height
+            For Each objView As ToolStripItem In m_strip.Items
+                intHeight = Math.Max(intHeight, objView.GetPreferredSize(Size.Empty).Height + objView.Margin.Vertical + m_strip.Padding.Vertical)
+            Next
+            If Dock <> DockStyle.Fill Then Height = intHeight
             If Manager IsNot Nothing Then Manager.RecalcLayout()
         End Sub
 

@@ -244,6 +244,24 @@ Public Class AppTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarsAreTallEnoughForTheirImages()
+        Dim objWorkspace As FWorkspace = Ui.Workspace()
+        Ui.Answer = AddressOf DontSave
+        Try
+            Ui.Run(Sub()
+                       Dim objTest As TestDocument = NewTest(objWorkspace)
+                       Dim intImage As Integer = If(objWorkspace.ApplicationSettings.LargeToolbarIcons, 32, 16)
+                       For Each objBar As Bar In {objWorkspace.DotNetBarManager.Bars(1), objTest.barDesignView, objTest.barDocumentView, objTest.barAnswerSheetView}
+                           Assert.True(objBar.Height > intImage, objBar.Text & ": " & objBar.Height)
+                       Next
+                       objWorkspace.DotNetBarManager.Items("btnClose").RaiseClick()
+                   End Sub)
+        Finally
+            Ui.Answer = Nothing
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub HelpMenuAndHelpButtonsCallTheHelpWithNoError()
         Dim objWorkspace As FWorkspace = Ui.Workspace()
         Dim intUnexpected As Integer = Ui.Unexpected.Count

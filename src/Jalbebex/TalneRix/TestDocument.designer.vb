@@ -101,7 +101,6 @@ Partial Public Class TestDocument
         Me.TabControl.Size = New System.Drawing.Size(969, 663)
         Me.TabControl.Style = Crownwood.DotNetMagic.Common.VisualStyle.IDE
         Me.TabControl.TabIndex = 0
-        Me.TabControl.TabPages.AddRange(New Crownwood.DotNetMagic.Controls.TabPage() {Me.pgEditView, Me.pgPrintView, Me.pgAnswerSheet})
         Me.TabControl.TextInactiveColor = System.Drawing.SystemColors.ControlText
         Me.TabControl.TextTips = True
         '
@@ -704,6 +703,9 @@ Partial Public Class TestDocument
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(969, 1)
         Me.Panel3.TabIndex = 0
+        ' The pages are added last: the first one added is selected, and its SelectionChanged sets up
+        ' the toolbars and their panels' heights, which the panels' sizes above would undo.
+        Me.TabControl.TabPages.AddRange(New Crownwood.DotNetMagic.Controls.TabPage() {Me.pgEditView, Me.pgPrintView, Me.pgAnswerSheet})
         '
         'TestDocument
         '
