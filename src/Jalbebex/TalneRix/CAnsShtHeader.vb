@@ -107,7 +107,11 @@ Public Class CAnsShtHeader
                 sngWidth = Rect.Width * sngZoom
                 sngHeight = Rect.Height * sngZoom
                 objPen = New Pen(LineColor, LineWidth)
-                objGraphics.DrawRectangle(objPen, sngLeft, sngTop, sngWidth, sngHeight)
+                Try
+                    objGraphics.DrawRectangle(objPen, sngLeft, sngTop, sngWidth, sngHeight)
+                Finally
+                    objPen.Dispose()
+                End Try
             End If
 
             For Each objLine In Lines
