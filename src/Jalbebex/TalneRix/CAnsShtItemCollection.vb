@@ -53,7 +53,7 @@ Public Class CAnsShtItemCollection
                 ' list, so at most one item is removed.
                 For Each AnsShtItem In Me
                     If AnsShtItem.Key = strKey Then
-                        Dim intIndex As Integer = AnsShtItem.Index
+                        Dim intIndex As Integer = List.IndexOf(AnsShtItem)
                         If intIndex > Count - 1 Or intIndex < 0 Then
                             System.Windows.Forms.MessageBox.Show("Index not valid!")
                             Exit For
