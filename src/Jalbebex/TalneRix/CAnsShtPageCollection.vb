@@ -53,7 +53,7 @@ Public Class CAnsShtPageCollection
                 For Each AnsShtPage As CAnsShtPage In Me
                     If AnsShtPage.Key = strKey Then
                         Dim intIndex As Integer
-                        intIndex = AnsShtPage.Index
+                        intIndex = List.IndexOf(AnsShtPage)
                         If intIndex > Count - 1 Or intIndex < 0 Then
                             MessageBox.Show("Index not valid!")
                         Else
