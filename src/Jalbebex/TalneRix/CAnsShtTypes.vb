@@ -154,9 +154,9 @@ Public Class CAnsShtElementsCollection
             Dim objAnsShtElement As CAnsShtElement
             For Each objAnsShtElement In Me
                 If objAnsShtElement.Key = strKey Then
-                    ' Removes at the element's stored Index, not at its place in the loop. Exit
+                    ' Removes at the element's current place in the list. Exit
                     ' Sub stops the loop right after the list changes.
-                    Dim intIndex As Integer = objAnsShtElement.Index
+                    Dim intIndex As Integer = List.IndexOf(objAnsShtElement)
                     If intIndex > Count - 1 Or intIndex < 0 Then
                         MessageBox.Show("Index not valid!")
                     Else
