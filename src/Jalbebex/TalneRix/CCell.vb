@@ -211,8 +211,12 @@ Public Class CCell
             Dim objBrush As New SolidBrush(Me.Background)
 
             objGraphics.FillRectangle(objBrush, objRect)
+            objBrush.Dispose()
             objBrush = New SolidBrush(Color.Black)
             objGraphics.DrawString(Me._text, objFont, objBrush, objRect, StringFormat)
+            objBrush.Dispose()
+            objFont.Dispose()
+            StringFormat.Dispose()
             Me.LeftLine.Draw(objGraphics)
             Me.RightLine.Draw(objGraphics)
             Me.TopLine.Draw(objGraphics)
