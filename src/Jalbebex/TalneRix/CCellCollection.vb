@@ -64,9 +64,8 @@ Public Class CCellCollection : Inherits CollectionBase
             If strKey <> Nothing Then
                 For Each obj As CCell In Me
                     If obj.Key = strKey Then
-                        ' Removal uses the stored Index, which matches the list position only
-                        ' while no earlier cell has been removed.
-                        intIndex = obj.Index
+                        ' Removal uses the cell's current position in the list.
+                        intIndex = Me.List.IndexOf(obj)
                         If (intIndex > Me.Count - 1) Or (intIndex < 0) Then
                             System.Windows.Forms.MessageBox.Show("Index not valid!")
                         Else
@@ -109,7 +108,7 @@ Public Class CCellCollection : Inherits CollectionBase
                 If strKey <> Nothing Then
                     For Each obj As CCell In Me
                         If obj.Key = strKey Then
-                            Return CType(Me.List(obj.Index), CCell)
+                            Return obj
                         End If
                     Next
                 End If
