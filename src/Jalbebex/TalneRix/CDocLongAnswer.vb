@@ -144,7 +144,7 @@ Public Class CDocLongAnswer
             'Create the lines
             For intCount = 0 To intLineCount - 1
 
-                objLine = New CLine(objColor)
+                objLine = New CLine(objLineColor)
 
                 Lines.Add(objLine)
 
