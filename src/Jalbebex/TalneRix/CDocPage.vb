@@ -475,7 +475,7 @@ Namespace Jalbebex.TalneRix
         Public Sub Draw(ByVal objGraphics As System.Drawing.Graphics, ByVal sngZoom As Single, ByVal blnKey As Boolean, ByVal intLeftOffset As Integer, ByVal intTopOffset As Integer, ByVal blnDrawToPrinter As Boolean)
             'Draws the document page
             Dim objItem As CDocumentItem
-            Dim strFormat As New StringFormat
+            Dim strFormat As StringFormat = Nothing
             Try
                 ' The page is cleared to white first, so nothing from a previous draw on the same
                 ' surface shows through.
@@ -522,6 +522,8 @@ Namespace Jalbebex.TalneRix
                 Footer.Draw(objGraphics, sngZoom, blnKey, intLeftOffset, intTopOffset, strFormat)
             Catch ex As Exception
                 MExceptionHandler.HandleException(m_strModuleName, ex)
+            Finally
+                If strFormat IsNot Nothing Then strFormat.Dispose()
             End Try
         End Sub
     End Class
@@ -529,6 +531,14 @@ Namespace Jalbebex.TalneRix
         Inherits CollectionBase
 
         Private m_strModuleName As String = "CDocPageCollection"
+
+        Protected Overrides Sub OnRemoveComplete(ByVal index As Integer, ByVal value As Object)
+            MyBase.OnRemoveComplete(index, value)
+            'Keep each page's Index equal to its position in the collection
+            For i As Integer = index To Count - 1
+                CType(List.Item(i), CDocPage).Index = i
+            Next
+        End Sub
 
         Public Sub Add(ByVal Page As CDocPage)
 
