@@ -224,10 +224,11 @@ Public Class CDocument
                     objItem = Items.Item(intCount)
                     ' The flag is cleared before jumping, so when this same item is examined again
                     ' at the top of the next page it is placed instead of breaking again. The
-                    ' break always starts a new page, never just a new column.
+                    ' break always starts a new page, never just a new column, unless the page is
+                    ' still empty, in which case the item is placed where it is.
                     If objItem.StartNewPage Then
                         objItem.StartNewPage = False
-                        GoTo NextPage
+                        If intColumnCounter > 1 Or intElementTop <> intPageTop + objPage.Header.Height Then GoTo NextPage
                     End If
 
                     ' The test is strictly less-than, so an item exactly as tall as the space left
@@ -920,6 +921,7 @@ StopItAlready:
                     MessageBox.Show("The selected printer is not available.", MStartUp.Workspace.ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End Try
             End If
+            PrintSetup.Dispose()
 
         Catch ex As Exception
             HandleException(m_strModuleName, ex)
