@@ -77,8 +77,8 @@ Public Class CDocumentItemCollection
                 For Each DocumentItem As CDocumentItem In Me
                     'If we find an item with a matching key, get its index and remove from the collection.
                     If DocumentItem.Key = strKey Then
-                        ' Removal goes by the stored Index, not the loop position.
-                        intIndex = DocumentItem.Index
+                        ' Removal goes by the item's current position in the list, not the stored Index.
+                        intIndex = List.IndexOf(DocumentItem)
                         'Check to see if there is an item at the supplied index.
                         If intIndex > Count - 1 Or intIndex < 0 Then
                             System.Windows.Forms.MessageBox.Show("Index not valid!")
