@@ -145,6 +145,8 @@ Namespace Jalbebex.TalneRix
                 If Me._visible = True Then
                     objGraphics.DrawEllipse(boxPen, ellipseRect)
                 End If
+                fillBrush.Dispose()
+                boxPen.Dispose()
             Catch ex As Exception
                 MExceptionHandler.HandleException(m_strModuleName, ex)
             End Try
