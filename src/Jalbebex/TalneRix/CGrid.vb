@@ -364,8 +364,9 @@ Namespace Jalbebex.TalneRix
         ''' </summary>
         Public Sub Draw(ByVal objGraphics As Graphics)
             Try
-                Dim penLight As New Pen(Color.DarkGray, 1)
-                objGraphics.DrawLine(penLight, X1, Y1, X2, Y2)
+                Using penLight As New Pen(Color.DarkGray, 1)
+                    objGraphics.DrawLine(penLight, X1, Y1, X2, Y2)
+                End Using
             Catch ex As Exception
 
                 Call MExceptionHandler.HandleException(m_strModuleName, ex)
