@@ -221,9 +221,9 @@ Public Class CItemFillBlank
             Dim objItem As New CItemFillBlank
             objItem.Text = Me.Text
             objItem.Answer = Me.Answer
-            ' The copy gets the same ListBox, not a new one, so words added to either item appear
-            ' in both.
-            objItem.Words = Me.Words
+            ' The copy gets its own ListBox holding the same words, so words added to either item
+            ' appear only in that item.
+            objItem.Words.Items.AddRange(Me.Words.Items)
             objItem.Marks = Me.Marks
             objItem.IsActive = Me.IsActive
             objItem.QuestionImage = Me.QuestionImage
