@@ -182,6 +182,8 @@ Namespace Jalbebex.TalneRix
                     labelRect = New RectangleF(x, y, width, height)
                     ' draw the text in the rectangle
                     objGraphics.DrawString(Me.Text, labelFont, fillBrush, labelRect, objStringFormat)
+                    labelFont.Dispose()
+                    fillBrush.Dispose()
                 End If
             Catch ex As Exception
                 MExceptionHandler.HandleException(m_strModuleName, ex)
