@@ -14,8 +14,8 @@ Public Class CDocElementsCollection
     Public Sub Add(ByVal DocElement As CDocElement)
         Try
             List.Add(DocElement)
-            ' Index records the element's position when it was added. Remove(strKey) later removes
-            ' by this stored value, not by searching for the element's current position.
+            ' Index records the element's position when it was added. Remove(strKey) does not rely
+            ' on this stored value; it looks up the element's current position.
             DocElement.Index = Count - 1
         Catch ex As Exception
             MExceptionHandler.HandleException(m_strModuleName, ex)
@@ -60,9 +60,8 @@ Public Class CDocElementsCollection
             If strKey <> Nothing Then
                 For Each DocElement In Me
                     If DocElement.Key = strKey Then
-                        ' This assumes the stored Index still equals the element's position in the
-                        ' list.
-                        index = DocElement.Index
+                        ' Use the element's current position in the list, not its stored Index.
+                        index = List.IndexOf(DocElement)
                         ' Check to see if there is an element at the supplied index.
                         If index > Count - 1 Or index < 0 Then
                             ' If no item found, alert the user.
