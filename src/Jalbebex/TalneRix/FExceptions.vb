@@ -29,11 +29,15 @@ Public Class FExceptions
                 ' CreateText overwrites an existing file of the chosen name.
                 f = System.IO.File.CreateText(savefile.FileName)
                 If Not f Is Nothing Then
-                    f.Write(Me.txtException.Text)
-                    f.Close()
+                    Try
+                        f.Write(Me.txtException.Text)
+                    Finally
+                        f.Close()
+                    End Try
                 End If
             End If
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
