@@ -220,7 +220,7 @@ Public Class FPrint
                         ToPage = Integer.Parse(txtToPage.Text)
                     End If
 
-                    If (FromPage < MinimumPage) Or (FromPage > MaximumPage) Or (ToPage < MinimumPage) Or (ToPage > MaximumPage) Then
+                    If (FromPage < MinimumPage) Or (FromPage > MaximumPage) Or (ToPage < MinimumPage) Or (ToPage > MaximumPage) Or (FromPage > ToPage) Then
                         MessageBox.Show("This value is not within the page range. Enter a value between " & MinimumPage & " and " & MaximumPage & ".", "Print", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         ' The dialog stays open for the user to correct the range: only the end of
                         ' this handler sets OK (a button DialogResult of OK would close it under Mono
@@ -264,6 +264,7 @@ Public Class FPrint
             End If
             DialogResult = DialogResult.OK
         Catch ex As Exception
+            DialogResult = DialogResult.None
             MExceptionHandler.HandleException(Me.Name, ex)
         End Try
     End Sub
