@@ -100,6 +100,7 @@ Public Class FWorkspace
             Graphics = Me.CreateGraphics()
 
             'start the backup timer
+            BackupTimer.SynchronizingObject = Me
             BackupTimer_SetInterval(ApplicationSettings.BackupInterval)
 
             'add an event handler for the timer
@@ -1311,6 +1312,7 @@ Public Class FWorkspace
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
         Finally
+            If Not objOpenFileDialog Is Nothing Then objOpenFileDialog.Dispose()
             Windows.Forms.Cursor.Current = Cursors.Default
         End Try
     End Sub
@@ -1324,8 +1326,8 @@ Public Class FWorkspace
         Try
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
-            ' The key is only the file name. The duplicate check below compares full paths, so two
-            ' files with the same name in different folders both pass it and share the same key.
+            ' The key is only the file name, so a second test with the same file name from another
+            ' folder is refused below instead of sharing the same key.
             strKey = Path.GetFileName(strFilePath)
 
             For Each objTestDocument In TestDocuments
@@ -1333,6 +1335,10 @@ Public Class FWorkspace
                 ' different path or letter case is not caught.
                 If objTestDocument.TestFilePath = strFilePath Then
                     MessageBox.Show("Test is already open.", ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Exit Sub
+                End If
+                If objTestDocument.Key = strKey Then
+                    MessageBox.Show("A test with the same file name is already open.", ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 End If
             Next
