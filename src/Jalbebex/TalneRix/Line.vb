@@ -103,7 +103,9 @@ Namespace Jalbebex.TalneRix
                     Dim sngY1 As Single = CSng(Me.Y1) * sngZoom - CSng(intTopOffset)
                     Dim sngY2 As Single = CSng(Me.Y2) * sngZoom - CSng(intTopOffset)
                     objPen = New Pen(Me.Color, sngPenWidth)
-                    objGraphics.DrawLine(objPen, sngX1, sngY1, sngX2, sngY2)
+                    Using objPen
+                        objGraphics.DrawLine(objPen, sngX1, sngY1, sngX2, sngY2)
+                    End Using
                 End If
 
             Catch ex As Exception
@@ -167,10 +169,10 @@ Namespace Jalbebex.TalneRix
                     ' there is a line
                     For Each objLine In Me
                         If objLine.Key = strKey Then
-                            ' This removes by the stored Index, not by the position in the loop.
+                            ' This removes by the line's current position in the list, not by the stored Index.
                             ' Exit For must follow the removal, because changing the list ends a
                             ' For Each with an error on the next step.
-                            intIndex = objLine.Index
+                            intIndex = List.IndexOf(objLine)
                             If intIndex > Me.Count - 1 Or intIndex < 0 Then
                                 ' there is no line
                                 MessageBox.Show("Index not valid!")
