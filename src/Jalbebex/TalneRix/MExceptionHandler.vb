@@ -13,7 +13,7 @@ Module MExceptionHandler
         Dim strMessage, strModuleName, strDate As String
         Dim strStackTrace As String = ""
         Dim strVersion As String = ""
-        Dim frmException As FExceptions
+        Dim frmException As FExceptions = Nothing
 
         strModuleName = ""
         strMessage = ""
@@ -87,6 +87,7 @@ Module MExceptionHandler
             frmException.ShowDialog()
 
         Finally
+            If frmException IsNot Nothing Then frmException.Dispose()
         End Try
 
     End Sub
