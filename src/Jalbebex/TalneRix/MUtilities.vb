@@ -743,7 +743,7 @@ Module MUtilities
     'POSTCONDITION: THE MOST CONCISE COLOR ( SANS NAME AND KNOWN COLORS )STRING IS RETURNED
     Public Function GetShortColorString(ByVal strValue As String) As String
         Try
-            If strValue.Substring(0, 5) = "Color" Then
+            If strValue.StartsWith("Color") Then
                 Dim intLength As Integer
                 Dim intStart As Integer
 
@@ -1429,6 +1429,7 @@ Module MUtilities
 
             objBitmap = New Bitmap(intWidth, intHeight, g)
             g.Dispose()
+            txtTextBox.Dispose()
             g = Graphics.FromImage(objBitmap)
             ' 'Clear' option for transparent formats like GIF and PNG
             g.Clear(Color.White)
@@ -1449,7 +1450,7 @@ Module MUtilities
             Dim intRandomNumber As Integer = 0
             Dim intDifference As Integer = maxValue - minValue + 1
             Dim intLoopControl As Integer = maxValue - minValue + 1
-            Dim arNumbers(intDifference) As Integer
+            Dim arNumbers(intDifference - 1) As Integer
 
             Dim lstNumbers As New ListBox
             For intLoopCounter = minValue To maxValue
@@ -1537,7 +1538,13 @@ Module MUtilities
 
             numBytes = fs.Read(buffer, 0, bufferSize)
 
-            objXMLTextWriter.WriteBase64(buffer, 0, numBytes)
+            Do While numBytes > 0
+                objXMLTextWriter.WriteBase64(buffer, 0, numBytes)
+                numBytes = fs.Read(buffer, 0, bufferSize)
+            Loop
+
+            fs.Close()
+            bmpImage.Dispose()
         Catch oException As Exception
             MExceptionHandler.HandleException(m_strModuleName, oException)
         End Try
@@ -1567,10 +1574,13 @@ Module MUtilities
 
             ' Read the BASE-64 data into the buffer.
             intNumBytes = objXMLTextReader.ReadBase64(bytBuffer, 0, intBufferSize)
+            Do While intNumBytes > 0
+                msImageData.Write(bytBuffer, 0, intNumBytes)
+                intNumBytes = objXMLTextReader.ReadBase64(bytBuffer, 0, intBufferSize)
+            Loop
             Dim imaTemp As Image = Nothing
 
-            If intNumBytes > 0 Then
-                msImageData.Write(bytBuffer, 0, intNumBytes)
+            If msImageData.Length > 0 Then
                 msImageData.Position = 0
                 Try
                     imaTemp = New Bitmap(msImageData)
