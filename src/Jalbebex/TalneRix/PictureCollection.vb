@@ -112,10 +112,10 @@ Namespace Jalbebex.TalneRix
                     ' there is a Picture
                     For Each objPicture In Me
                         If objPicture.Key = strKey Then
-                            ' This removes by the stored Index. Exit For must follow the removal,
+                            ' This removes by the current position. Exit For must follow the removal,
                             ' because changing the list ends a For Each with an error on the next
                             ' step.
-                            intIndex = objPicture.Index
+                            intIndex = List.IndexOf(objPicture)
                             If intIndex > Me.Count - 1 Or intIndex < 0 Then
                                 ' there is no Picture
                                 MessageBox.Show("Index not valid!")
