@@ -348,8 +348,8 @@ Namespace Jalbebex.TalneRix
         If strKey <> Nothing Then
           For Each objChoice In Me
             If objChoice.Key = strKey Then
-              ' The choice is removed at its stored Index, not at its place in the loop.
-              Dim intIndex As Integer = objChoice.Index
+              ' The choice is removed at its current place in the list, not at its stored Index.
+              Dim intIndex As Integer = List.IndexOf(objChoice)
 
               If intIndex > Count - 1 Or intIndex < 0 Then
                 System.Windows.Forms.MessageBox.Show("Index not valid!")
