@@ -373,7 +373,7 @@ Public Class CRandomGenerator
             'This collection will hold the numbers we are randomizing.
             Numbers.Clear()
             'get the number randomized
-            intCount = UBound(intNumbers)
+            intCount = UBound(intNumbers) + 1
             'Assign the numbers to the numbercollection
             For i = 0 To intCount - 1
                 ' Number1 stores the zero-based position, and that is the value written back into
