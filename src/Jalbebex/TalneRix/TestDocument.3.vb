@@ -145,9 +145,10 @@ Partial Public Class TestDocument
                 ' If the file at TestFilePath no longer exists, nothing is written and the result
                 ' is False.
                 If File.Exists(TestFilePath) Then
-                    SaveData(MyFileStream)
-                    m_blnTestIsChanged = False
-                    Return True
+                    If SaveData(MyFileStream) Then
+                        m_blnTestIsChanged = False
+                        Return True
+                    End If
                 End If
             End If
         Catch ex As Exception
@@ -166,6 +167,7 @@ Partial Public Class TestDocument
                     Return False
                 End If
             Else
+                saveFiledlg.Dispose()
                 Return False
             End If
             strTestFilePath = saveFiledlg.FileName
@@ -173,9 +175,10 @@ Partial Public Class TestDocument
             ' Choosing the current path again rewrites the stream that is already open instead of
             ' creating a new file.
             If strTestFilePath = TestFilePath Then
-                SaveData(MyFileStream)
-                m_blnTestIsChanged = False
-                Return True
+                If SaveData(MyFileStream) Then
+                    m_blnTestIsChanged = False
+                    Return True
+                End If
             Else
                 ' Closing the old stream releases the lock on the previous file before the new one
                 ' is created.
@@ -186,6 +189,9 @@ Partial Public Class TestDocument
                     MyFileStream = File.Create(strTestFilePath)
                 Catch ex As Exception
                     MessageBox.Show("File is currently open by another process.", "TalneRix", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    If TestFilePath <> String.Empty Then
+                        MyFileStream = File.Open(TestFilePath, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+                    End If
                     Return False
                 End Try
                 If SaveData(MyFileStream) = True Then
@@ -299,6 +305,7 @@ Partial Public Class TestDocument
             xw.Flush()
             xw.Close()
             xw = Nothing
+            Return True
         Catch ex As Exception
             MExceptionHandler.HandleException(Name, ex)
         End Try
@@ -421,6 +428,8 @@ Partial Public Class TestDocument
                 xmldoc.Load(MyFileStream)
             Catch ex As Exception
                 MessageBox.Show(ex.Message, MStartUp.Workspace.ApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MyFileStream.Close()
+                MyFileStream = Nothing
                 Return False
             End Try
 
@@ -615,6 +624,8 @@ Partial Public Class TestDocument
                         obj = New CItemFillBlank
                     Case Else
                         MessageBox.Show("No such item.")
+                        iterator.Current.MoveToParent()
+                        Continue Do
                 End Select
                 strValue = iterator2.Current.Name
                 strValue = iterator2.Current.Value
@@ -675,6 +686,9 @@ Partial Public Class TestDocument
                     Case "List"
                         obj = New CItemList
                         obj.OpenLegacy(iterator)
+                    Case Else
+                        iterator.Current.MoveToParent()
+                        Continue While
                 End Select
                 DataItems.Add(obj)
                 iterator.Current.MoveToParent()
