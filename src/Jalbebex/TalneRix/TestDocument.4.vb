@@ -747,15 +747,19 @@ Partial Public Class TestDocument
 
         Try
 
-            Dim fSymbol As New FSymbols
+            Using fSymbol As New FSymbols
 
-            fSymbol.ShowDialog()
-            ' The chosen symbols are handed over through the system clipboard and pasted into the
-            ' active text box of the current editor. Whatever was on the clipboard before is
-            ' replaced.
-            Clipboard.SetDataObject(fSymbol.Symbols)
+                fSymbol.ShowDialog()
+                ' The chosen symbols are handed over through the system clipboard and pasted into the
+                ' active text box of the current editor. Whatever was on the clipboard before is
+                ' replaced.
+                If fSymbol.Symbols <> String.Empty Then
+                    Clipboard.SetDataObject(fSymbol.Symbols)
 
-            CurrentItem.CurrentTextBox.Paste()
+                    CurrentItem.CurrentTextBox.Paste()
+                End If
+
+            End Using
 
         Catch ex As Exception
             MExceptionHandler.HandleException(Me.Name, ex)
