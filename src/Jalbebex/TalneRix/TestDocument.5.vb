@@ -333,6 +333,7 @@ Partial Public Class TestDocument
                 ' Only a single selection changes the shown item. Multi-selection with the arrow
                 ' keys leaves it as is.
                 If Me.ListView1.SelectedItems.Count = 1 Then
+                    UpdateCurrentItem()
                     m_intCurrentItem = Me.ListView1.SelectedItems(0).Index
                     ShowItem(False)
                 End If
@@ -774,6 +775,8 @@ Partial Public Class TestDocument
 
                                 ' Skip All ends the whole run at once.
                                 If blnSkipAll Then
+                                    Workspace.SpellChecker = Nothing
+                                    SetChangeSwitches()
                                     Exit Sub
                                 End If
                             End If
@@ -787,6 +790,8 @@ Partial Public Class TestDocument
                                     CurrentItem.SpellCheck(blnSkipAll)
                                     If blnSkipAll Then
 
+                                        Workspace.SpellChecker = Nothing
+                                        SetChangeSwitches()
                                         Exit Sub
                                     End If
                                 End If
