@@ -362,6 +362,8 @@ Partial Public Class TestDocument
     Private Sub GetDocumentGraphics()
         Dim intDocWidth As Integer
         Dim intDocHeight As Integer
+        Dim imgOld As Image
+        Dim gfxOld As Graphics
 
         Try
             intDocWidth = Document.Properties.BoundsWidth
@@ -371,8 +373,12 @@ Partial Public Class TestDocument
             picPrintView.Height = CType(intDocHeight * Document.PageZoom, Integer)
             ' The bitmap is 24-bit RGB with no alpha channel, so the page is drawn onto an opaque
             ' image.
+            imgOld = picPrintView.Image
+            gfxOld = DocumentGraphics
             picPrintView.Image = New Bitmap(picPrintView.Width, picPrintView.Height, Imaging.PixelFormat.Format24bppRgb)
             DocumentGraphics = Graphics.FromImage(picPrintView.Image)
+            If gfxOld IsNot Nothing Then gfxOld.Dispose()
+            If imgOld IsNot Nothing Then imgOld.Dispose()
 
         Catch Exc As Exception
             HandleException(Name, Exc)
