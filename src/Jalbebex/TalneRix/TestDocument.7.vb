@@ -42,14 +42,15 @@ Partial Public Class TestDocument
                 ' The graphics must be created before drawing, because DrawPage paints into
                 ' AnswerSheetGraphics.
                 GetAnswerSheetGraphics()
+                m_blnAnswerSheetIsChanged = False
                 AnswerSheetDrawPage()
 
                 pgAnswerSheet.BringToFront()
             End If
 
-            ' If BuildView or drawing throws, control jumps to the handler and skips this line.
-            ' The flag stays True, so the next switch to this view tries again.
-            m_blnAnswerSheetIsChanged = False
+            ' If BuildView throws, control jumps to the handler and skips clearing the flag. If
+            ' drawing throws, the drawing handler sets the flag again. Either way the flag stays
+            ' True, so the next switch to this view tries again.
 
         Catch ex As Exception
             HandleException(MyBase.Name, ex)
@@ -62,6 +63,7 @@ Partial Public Class TestDocument
             ' Drawing into the image does not repaint the PictureBox, so it is refreshed here.
             picAnswerSheet.Refresh()
         Catch ex As Exception
+            m_blnAnswerSheetIsChanged = True
             HandleException(MyBase.Name, ex)
         End Try
     End Sub
@@ -82,8 +84,12 @@ Partial Public Class TestDocument
             ' A new bitmap and Graphics are made for each rebuild because the size follows the
             ' zoom. A zero width or height makes the Bitmap constructor throw, and the handler
             ' then leaves the old graphics in place.
+            Dim imgOld As System.Drawing.Image = picAnswerSheet.Image
+            Dim grfOld As Graphics = AnswerSheetGraphics
             picAnswerSheet.Image = New Bitmap(picAnswerSheet.Width, picAnswerSheet.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
             AnswerSheetGraphics = Graphics.FromImage(picAnswerSheet.Image)
+            If grfOld IsNot Nothing Then grfOld.Dispose()
+            If imgOld IsNot Nothing Then imgOld.Dispose()
 
         Catch ex As Exception
             HandleException(MyBase.Name, ex)
