@@ -193,6 +193,7 @@ Public Class UItemMatching
             Dim rightText As String = String.Empty
             Dim matchText As String = String.Empty
             Dim arrRightText() As String = New String(14) {}
+            Dim arrNewText() As String = New String(14) {}
 
             listRight = New ListBox
 
@@ -217,6 +218,7 @@ Public Class UItemMatching
             ' directly would give row 2 the text just written into row 1.
             For i = 0 To 14
                 arrRightText(i) = rightTB(i).Text
+                arrNewText(i) = rightTB(i).Text
             Next
 
             For i = 0 To 14
@@ -226,11 +228,11 @@ Public Class UItemMatching
                         rightText = arrQuestionNumbers(j)
                         ' Rows with a base item are realigned first, so row i holds the text its
                         ' match number points to. The number is parsed from the label, so a blank
-                        ' or non-numeric label throws and the handler reports it. By then earlier
-                        ' rows are already rewritten. A number outside 1 to 15 finds no slot, and
+                        ' or non-numeric label throws and the handler reports it. The boxes are only
+                        ' rewritten after every row is parsed. A number outside 1 to 15 finds no slot, and
                         ' the row keeps its current text.
                         If Integer.Parse(matchText) = Integer.Parse((rightText.Substring(0, rightText.Length - 1))) Then
-                            rightTB(i).Text = arrRightText(j).Trim
+                            arrNewText(i) = arrRightText(j).Trim
                             Exit For
                         End If
                     Next
@@ -238,8 +240,12 @@ Public Class UItemMatching
             Next
 
             For i = 0 To 14
+                rightTB(i).Text = arrNewText(i)
+            Next
+
+            For i = 0 To 14
                 ' Empty right boxes are left out, so the list can hold fewer than 15 entries. Only
-                ' the first Count boxes are rewritten, and the rest keep their text.
+                ' the first Count boxes receive entries, and the rest are cleared.
                 If rightTB(i).Text <> String.Empty Then
                     objMatching = New CMatchingItem
                     objMatching.Right = rightTB(i).Text.Trim
@@ -267,6 +273,10 @@ Public Class UItemMatching
                         Exit For
                     End If
                 Next
+            Next
+
+            For i = listRight.Items.Count To 14
+                rightTB(i).Text = String.Empty
             Next
 
             listRight = Nothing
