@@ -88,9 +88,10 @@ Public Class UTestItem
     ''' returns Nothing, so callers cannot tell a failure from cancelling with no image.
     ''' </summary>
     Public Function EditPicture(ByVal img As Image) As Image
+        Dim dlgPicEditor As FPictureEditor = Nothing
         Try
             Cursor.Current = Cursors.WaitCursor
-            Dim dlgPicEditor As New FPictureEditor
+            dlgPicEditor = New FPictureEditor
             ' With no image, the editor opens empty and none of its size fields are set.
             If Not img Is Nothing Then
                 dlgPicEditor.OriginalImage = img
@@ -110,6 +111,7 @@ Public Class UTestItem
         Finally
             ' The cursor goes back to the default on every path, including after an exception.
             Cursor.Current = Cursors.Default
+            If dlgPicEditor IsNot Nothing Then dlgPicEditor.Dispose()
         End Try
     End Function
 
@@ -170,11 +172,10 @@ Public Class UTestItemCollection
                 ' message.
                 For Each TestItem As UTestItem In Me
                     If TestItem.Key = strKey Then
-                        ' The position comes from the Index recorded when the item was added, not
-                        ' from where the key was found during this loop. It relies on Index still
-                        ' matching the item's place in the list. Nothing in this class renumbers
+                        ' The position is looked up from the item's current place in the list, not
+                        ' from the Index recorded when it was added. Nothing in this class renumbers
                         ' Index after a removal.
-                        Dim intIndex As Integer = TestItem.Index
+                        Dim intIndex As Integer = List.IndexOf(TestItem)
                         If intIndex > Count - 1 Or intIndex < 0 Then
                             Windows.Forms.MessageBox.Show("Index not valid!")
                         Else
