@@ -395,6 +395,7 @@ Public Class CItemMatching
         Dim strMatch As String = String.Empty
         Dim strIndex As String = String.Empty
         Dim strRightCopy(14) As String
+        Dim intSlot As Integer = -1
 
         Try
             intCounter = 0
@@ -441,7 +442,7 @@ Public Class CItemMatching
             'retreive the randomized items back to the RightColumn array
             For intCounter = 0 To 14
                 ' Blank right entries are left out of the shuffle, and the shuffled items are
-                ' written back from position 0 upward.
+                ' written back into the slots that held text, in order.
                 If RightColumn(intCounter).Trim <> String.Empty Then
                     objItem = New CMatchingItem
                     objItem.Right = RightColumn(intCounter).Trim
@@ -458,14 +459,18 @@ Public Class CItemMatching
                 objItem = lstItems.Items(intCounter)
                 'find the matched index for this item from the randomized items, 
                 'then put that matched index in it's corresponding element in the Match array
-                RightColumn(intCounter) = objItem.Right
+                'each item goes to the next slot that held right text before the shuffle
+                Do
+                    intSlot += 1
+                Loop While RightColumn(intSlot).Trim = String.Empty
+                RightColumn(intSlot) = objItem.Right
                 For intCounter2 = 0 To 14
                     ' objItem.Match still names the left row that owns this text, so this finds
                     ' that left row and points it at the text's new position. For example, text
                     ' from row 2 that lands at position 0 gives RightColumn(0) = that text and
                     ' Match(1) = "1".
                     If Integer.Parse(ItemIndex(intCounter2).Substring(0, ItemIndex(intCounter2).Length - 1)) = Integer.Parse(objItem.Match) Then
-                        Match(intCounter2) = ItemIndex(intCounter).Substring(0, ItemIndex(intCounter).Length - 1)
+                        Match(intCounter2) = ItemIndex(intSlot).Substring(0, ItemIndex(intSlot).Length - 1)
                         Exit For
                     End If
                 Next
