@@ -350,6 +350,7 @@ Namespace Jalbebex.TalneRix
                 br = New SolidBrush(drawColor)
                 ' The swatch fills the whole area the grid provides.
                 e.Graphics.FillRectangle(br, e.Bounds)
+                br.Dispose()
             Catch ex As Exception
                 MExceptionHandler.HandleException(m_strModuleName, ex)
             End Try
