@@ -660,6 +660,7 @@ Public Class AnswerSheet
         strPaperName = "Custom" Or _
         strPaperName = "Custom..." Then
           MessageBox.Show(My.Resources.stringSelectedPaperSizeNotSupported, My.Resources.stringPageSetup, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions)
+          frmPrintDialog.Dispose()
           Exit Sub
         Else
           'stores the selections in My Save Settings
@@ -810,6 +811,8 @@ Public Class AnswerSheet
       End Try
 
     End If
+    RemoveHandler dlgPrint.OnPrinterChanged, AddressOf OnPrinterChanged
+    dlgPrint.Dispose()
 #End Region
 
   End Sub
