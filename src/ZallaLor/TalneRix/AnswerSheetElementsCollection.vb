@@ -34,7 +34,7 @@ Namespace ZallaLor.TalneRix
             If key <> Nothing Then
                 For Each answerSheetElement As AnswerSheetElement In Me
                     If answerSheetElement.Key = key Then
-                        index = answerSheetElement.Index
+                        index = Me.List.IndexOf(answerSheetElement)
                         If index > Count - 1 Or index < 0 Then
                             MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions())
                         Else
