@@ -34,8 +34,9 @@ Public Class AnswerSheetHeader
             Dim top As Single = (Rect.Top * zoom) - topOffset
             Dim width As Single = Rect.Width * zoom
             Dim myheight As Single = Rect.Height * zoom
-            Dim objPen As New Pen(LineColor, CType(LineWidth, Single))
-            objGraphics.DrawRectangle(objPen, left, top, width, myheight)
+            Using objPen As New Pen(LineColor, CType(LineWidth, Single))
+                objGraphics.DrawRectangle(objPen, left, top, width, myheight)
+            End Using
         End If
         For Each line In Lines
             line.Draw(objGraphics, zoom, leftOffset, topOffset)
