@@ -49,9 +49,9 @@ Public Class AnswerSheetItemCollection
 
             For Each obj In Me
                 If obj.Key = key Then
-                    ' Removes at the position recorded by Add, not the position reached while
-                    ' enumerating.
-                    index = obj.Index
+                    ' Removes at the item's current position in the list, not the position
+                    ' recorded by Add.
+                    index = Me.List.IndexOf(obj)
                     If index > Me.Count - 1 Or index < 0 Then
                         MessageBox.Show( _
                          My.Resources.stringIndexNotValid, _
