@@ -177,6 +177,7 @@ Public Class AnswerSheetPage
         Dim objCenterStringFormat As New StringFormat
         ' Printing uses typographic formatting with the system text hint. The screen uses default
         ' formatting with antialiasing and a contrast of 3.
+        objCenterStringFormat.Dispose()
         If drawToPrinter = True Then
             objStringFormat = StringFormat.GenericTypographic
             objStringFormat.FormatFlags = StringFormatFlags.NoClip
@@ -226,6 +227,8 @@ Public Class AnswerSheetPage
             End If
         End If
         Me.Footer.Draw(objGraphics, zoom, leftOffset, topOffset, objStringFormat)
+        objStringFormat.Dispose()
+        objCenterStringFormat.Dispose()
     End Sub
 End Class
 End Namespace
