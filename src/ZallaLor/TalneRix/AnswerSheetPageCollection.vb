@@ -70,9 +70,9 @@ Public Class AnswerSheetPageCollection
         If key <> Nothing Then
             For Each p As AnswerSheetPage In Me
                 If p.Key = key Then
-                    ' The page is removed at its stored Index. Exit For has to follow RemoveAt,
+                    ' The page is removed at its current position in the list. Exit For has to follow RemoveAt,
                     ' because enumeration cannot go on after the list changes.
-                    Dim PageIndex As Integer = p.Index
+                    Dim PageIndex As Integer = List.IndexOf(p)
                     If PageIndex > Count - 1 Or PageIndex < 0 Then
                         MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, _
                                                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, GetMessageBoxOptions())
