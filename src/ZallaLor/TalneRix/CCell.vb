@@ -194,11 +194,15 @@ Public Class CCell
 
         'Draw the background color
         objGraphics.FillRectangle(br, rc)
+        br.Dispose()
 
         br = New SolidBrush(Color.Black)
         ' Text is laid out inside the cell rectangle, so a string wider than 30 px is wrapped or
         ' cut within the cell.
         objGraphics.DrawString(_text, fnt, br, rc, sf)
+        br.Dispose()
+        sf.Dispose()
+        fnt.Dispose()
 
         'Draw the boarders
         LeftLine.Draw(objGraphics)
