@@ -34,14 +34,14 @@ Public Class CCellCollection
     End Sub
 
     ''' <summary>
-    ''' Removes only the first cell with the key, at its stored Index; a Nothing key removes
+    ''' Removes only the first cell with the key, at its current position; a Nothing key removes
     ''' nothing. Stored Index values are not renumbered when a cell is removed.
     ''' </summary>
     Public Sub Remove(ByVal key As String)
         If key <> Nothing Then
             For Each cell As CCell In Me
                 If cell.Key = key Then
-                    Dim intIndex As Integer = cell.Index
+                    Dim intIndex As Integer = List.IndexOf(cell)
                     If intIndex > Count - 1 Or intIndex < 0 Then
                         MessageBox.Show(My.Resources.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions())
                         Return
@@ -70,7 +70,7 @@ Public Class CCellCollection
     End Property
 
     ''' <summary>
-    ''' Returns the first cell whose Key matches, fetched by its stored Index, or Nothing.
+    ''' Returns the first cell whose Key matches, or Nothing.
     ''' </summary>
     Default Public Overloads ReadOnly Property Item(ByVal key As String) As CCell
         Get
@@ -78,7 +78,7 @@ Public Class CCellCollection
                 If key <> Nothing Then
                     For Each cell As CCell In Me
                         If cell.Key = key Then
-                            Return List.Item(cell.Index)
+                            Return cell
                         End If
                     Next
                 End If
