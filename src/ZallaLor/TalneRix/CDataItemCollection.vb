@@ -31,7 +31,7 @@ Public Class CDataItemCollection
             List.Insert(0, value)
             Dim struct As DataItem = List.Item(0)
             Remove(0)
-            List.Insert(index, struct)
+            List.Insert(0, struct)
             ResetIndexing()
         Else
             ' Every item at or after the insertion point moves up one, so all indexes are
