@@ -46,8 +46,8 @@ Namespace ZallaLor.TalneRix
             End If
             For Each page As DocPage In Me
                 If page.Key = key Then
-                    Dim index As Integer = page.Index
-                    ' Removes by the page's stored Index rather than by where it is found now.
+                    Dim index As Integer = List.IndexOf(page)
+                    ' Removes by where the page is found now rather than by its stored Index.
                     ' Only the first page with a matching key is removed.
                     If index > Count - 1 Or index < 0 Then
                         MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions)
