@@ -44,7 +44,7 @@ Public Class CDocumentItemCollection
     End Sub
 
     ''' <summary>
-    ''' Removes only the first item whose Key matches, at its stored Index.
+    ''' Removes only the first item whose Key matches, at its current position in the list.
     ''' </summary>
     Public Sub Remove(ByVal key As String)
         ' In Visual Basic a string compared to Nothing also equals an empty string, so both
@@ -53,7 +53,7 @@ Public Class CDocumentItemCollection
         Dim objDocumentItem As DocumentItem
         For Each objDocumentItem In Me
             If objDocumentItem.Key = key Then
-                Dim index As Integer = objDocumentItem.Index
+                Dim index As Integer = Me.List.IndexOf(objDocumentItem)
                 If index > Me.Count - 1 Or index < 0 Then
                     '' Index out of range
                     MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, _
