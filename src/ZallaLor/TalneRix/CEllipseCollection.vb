@@ -57,9 +57,9 @@ Namespace ZallaLor.TalneRix
             ' removal keeps the loop from stepping on through a list that has just changed.
             For Each ellipse As Ellipse In Me
                 If ellipse.Key = key Then
-                    ' The position to remove comes from the stored Index, not from where the loop
-                    ' found the ellipse.
-                    index = ellipse.Index
+                    ' The position to remove is where the ellipse currently sits in the list, not
+                    ' its stored Index.
+                    index = List.IndexOf(ellipse)
                     If index > Count - 1 Or index < 0 Then
                         MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions())
                     Else
