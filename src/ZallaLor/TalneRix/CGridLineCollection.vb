@@ -64,8 +64,8 @@ Namespace ZallaLor.TalneRix
 
                 For Each gridLineItem As Gridline In Me
                     If gridLineItem.Key = key Then
-                        iIndex = gridLineItem.Index
-                        ' The Index was recorded when the gridline was added, so it is rechecked
+                        iIndex = List.IndexOf(gridLineItem)
+                        ' The position is taken from the list as it is now, and is rechecked
                         ' against the current Count.
                         If iIndex > Count - 1 Or iIndex < 0 Then
                             ' The collection is empty and / or the index is out of range
@@ -109,7 +109,7 @@ Namespace ZallaLor.TalneRix
                     If key <> Nothing Then
                         For Each gridLineItem As Gridline In Me
                             If gridLineItem.Key = key Then
-                                Return DirectCast(List.Item(gridLineItem.Index), Gridline)
+                                Return gridLineItem
                             End If
                         Next
                     End If
