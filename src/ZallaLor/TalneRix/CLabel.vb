@@ -247,6 +247,8 @@ Namespace ZallaLor.TalneRix
                 ' Alignment and wrapping inside the rectangle come from the objStringFormat
                 ' argument.
                 objGraphics.DrawString(_text, xFont, xSolidBrush, xRectangleF, objStringFormat)
+                xFont.Dispose()
+                xSolidBrush.Dispose()
             End If
         End Sub
     End Class
