@@ -65,9 +65,9 @@ Public Class CPictureCollection
         If key <> vbNullString Then
             For Each objLine In Me
                 If objLine.Key = key Then
-                    ' The removal uses the position stored in the picture's Index, not the
-                    ' position where the loop found it.
-                    jj = objLine.Index
+                    ' The removal uses the picture's current position in the list, not the
+                    ' position stored in its Index.
+                    jj = Me.List.IndexOf(objLine)
 
                     ' Check to see if there is a picture at the supplied index.
                     If jj > Me.Count - 1 Or jj < 0 Then
