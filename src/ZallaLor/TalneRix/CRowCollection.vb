@@ -68,9 +68,8 @@ Namespace ZallaLor.TalneRix
 
                 For Each Row As CRow In Me
                     If Row.Key = key Then
-                        iIndex = Row.Index
-                        ' The stored Index is checked against the current Count, because it was
-                        ' set when the row was added.
+                        iIndex = List.IndexOf(Row)
+                        ' The current position of the row is checked against the current Count.
                         If iIndex > Count - 1 Or iIndex < 0 Then
                             ' The collection is empty and / or the index is out of range
                             MessageBox.Show(Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions())
@@ -114,7 +113,7 @@ Namespace ZallaLor.TalneRix
                     If key <> Nothing Then
                         For Each Row As CRow In Me
                             If Row.Key = key Then
-                                Return DirectCast(List.Item(Row.Index), CRow)
+                                Return Row
                             End If
                         Next
                     End If
