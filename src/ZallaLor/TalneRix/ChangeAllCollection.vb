@@ -80,7 +80,7 @@ Public Class ChangeAllCollection
         If Not key = Nothing Then
             For Each changeall As ChangeAllItem In Me
                 If changeall.Key = key Then
-                    Dim index As Integer = changeall.Index()
+                    Dim index As Integer = List.IndexOf(changeall)
 
                     If index > Count - 1 Or index < 0 Then
                         MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, GetMessageBoxOptions)
@@ -117,7 +117,7 @@ Public Class ChangeAllCollection
                 If Not key = Nothing Then
                     For Each changeall As ChangeAllItem In Me
                         If changeall.Key = key Then
-                            Return CType(List.Item(changeall.Index), ChangeAllItem)
+                            Return changeall
                         End If
                     Next
                 End If
