@@ -81,8 +81,8 @@ Namespace ZallaLor.TalneRix
             If key <> Nothing Then
                 For Each item As Choice In Me
                     If item.Key = key Then
-                        ' Removes by the stored Index, not by the position found in this loop.
-                        index = item.Index
+                        ' Removes by the current position of the matching choice, not by the stored Index.
+                        index = MyBase.List.IndexOf(item)
                         ' Range check
                         If ((index > (Count - 1)) Or (index < 0)) Then
                             MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions)
