@@ -35,8 +35,8 @@ Public Class ChoiceElement
         '' Setup the element
         Me.Ellipse = New Ellipse(ellipseSize, objColor, objKeyColor, ellipseVisible, answer)
 
-        ' Example: width 201, number 15, bubble 14 leaves 201 - (15 + 14 + 5) = 167 for the text.
-        matchTextWidth = matchTextWidth - (Me.NumberLabel.Width + Ellipse.Width + 5)
+        ' Example: width 201, bubble 14, spacing 0 leaves 201 - (2 + 21 + 0 + 21) = 157 for the text.
+        matchTextWidth = matchTextWidth - (2 + CInt(Ellipse.Width * 1.5) * 2 + Me.BubbleSpacing)
         Me.TextLabel = New CLabel(text, objFont, objColor, matchTextWidth)
 
         '' Element height
@@ -206,7 +206,7 @@ Public Class CDocElementsCollection
         Dim objElement As DocElement
         For Each objElement In Me
             If objElement.Key = key Then
-                Dim index As Integer = objElement.Index
+                Dim index As Integer = Me.List.IndexOf(objElement)
                 If index > Me.Count - 1 Or index < 0 Then
                     '' Index out of range
                     MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, _
