@@ -238,7 +238,7 @@ Namespace ZallaLor.TalneRix
             'Set line locations
             For j = 0 To Me.Lines.Count - 1
                 'Test if lines will be out of the Boundaries
-                If currentTop > footerTop - 10 Then
+                If currentTop + dropLineHeight + If(j = 0, 0, elementSpacing) > footerTop - 10 Then
                     Exit For
                 End If
                 ' The first line is one text-line height below the question. Each later line is
