@@ -127,8 +127,8 @@ Namespace ZallaLor.TalneRix
         ''' shifted by the offsets.
         ''' </summary>
         Public Sub Draw(ByVal objGraphics As Graphics, ByVal zoom As Single, ByVal key As Boolean, ByVal leftOffset As Integer, ByVal topOffset As Integer, ByVal drawToPrinter As Boolean)
-            Dim objStringFormat As StringFormat = New StringFormat
-            Dim objStringFormat2 As StringFormat = New StringFormat
+            Dim objStringFormat As StringFormat = Nothing
+            Dim objStringFormat2 As StringFormat = Nothing
             objGraphics.Clear(Color.White)
 
             If drawToPrinter Then
@@ -182,6 +182,8 @@ Namespace ZallaLor.TalneRix
                 objStringFormat2.LineAlignment = StringAlignment.Center
                 objGraphics.DrawString(watermark, objFont, objBrush, objRectangle, objStringFormat2)
             End If
+            objStringFormat.Dispose()
+            objStringFormat2.Dispose()
         End Sub
 
     End Class
