@@ -139,7 +139,7 @@ Public Class DocTrueFalse
 
         ' Example: TextWidth 437 gives 201 per choice. The second choice starts at 437 \ 2 = 218,
         ' so the two columns do not overlap.
-        If layout = 1 Then
+        If layout <> 0 Then
             '' Shorten the width to 46% of total
             '' So that it will fit into the layout
             columnwidth2 = CInt(Me.TextWidth * 0.46)
