@@ -960,6 +960,7 @@ Namespace ZallaLor.TalneRix
                     MessageBox.Show(My.Resources.stringSelectedPrinterNotAvailable, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions)
                 End Try
             End If
+            objPrinterSettingsDialog.Dispose()
 
         End Sub
 
