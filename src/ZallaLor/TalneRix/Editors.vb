@@ -80,9 +80,10 @@ Namespace ZallaLor.TalneRix
         Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
             Dim strColor As String = CType(e.Value, String)
             Dim objColor As Color = Utilities.GetColorFromString(strColor)
-            Dim xSolidBrush As New SolidBrush(objColor)
-            ' The swatch fills the bounds rectangle supplied by the grid.
-            e.Graphics.FillRectangle(xSolidBrush, e.Bounds)
+            Using xSolidBrush As New SolidBrush(objColor)
+                ' The swatch fills the bounds rectangle supplied by the grid.
+                e.Graphics.FillRectangle(xSolidBrush, e.Bounds)
+            End Using
         End Sub
     End Class
 End Namespace
