@@ -144,6 +144,8 @@ Namespace ZallaLor.TalneRix
             If _visible Then
                 objGraphics.DrawEllipse(objPen, objRectangleF)
             End If
+            objBrush.Dispose()
+            objPen.Dispose()
         End Sub
     End Class
 End Namespace
