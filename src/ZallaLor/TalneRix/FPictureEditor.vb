@@ -153,7 +153,9 @@ Public Class FPictureEditor
             bitMap = New Bitmap(OriginalImage, ImageWidth, ImageHeight)
 
             ' Set Image to the dimentions we need  
+            Dim shownImage As Image = PictureBox.Image
             PictureBox.Image = bitMap
+            If shownImage IsNot Nothing AndAlso shownImage IsNot OriginalImage Then shownImage.Dispose()
         End If
         EnableDisableToolbarButtons()
     End Sub
@@ -171,7 +173,9 @@ Public Class FPictureEditor
             bitMap = New Bitmap(OriginalImage, ImageWidth, ImageHeight)
 
             ' Set Image to the dimentions we need  
+            Dim shownImage As Image = PictureBox.Image
             PictureBox.Image = bitMap
+            If shownImage IsNot Nothing AndAlso shownImage IsNot OriginalImage Then shownImage.Dispose()
         End If
         EnableDisableToolbarButtons()
     End Sub
@@ -198,7 +202,9 @@ Public Class FPictureEditor
 
                     ' Resize picture when it is larger than 800 pixels
                     If OriginalImage.Height > 800 Or OriginalImage.Width > 800 Then
+                        Dim loadedImage As Image = OriginalImage
                         OriginalImage = ReduceImage(OriginalImage)
+                        loadedImage.Dispose()
                     End If
 
                     PictureBox.Image = OriginalImage
@@ -258,6 +264,7 @@ Public Class FPictureEditor
             ' Draws the whole source rectangle into the smaller target, so the picture is scaled,
             ' not cut.
             g.DrawImage(oldImage, desired, cropped, GraphicsUnit.Pixel)
+            g.Dispose()
 
             Return NewImage
 
