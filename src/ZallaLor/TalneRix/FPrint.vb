@@ -164,8 +164,10 @@ Public Class FPrint
         ' here.
         If Me.chkCollate.CheckState = CheckState.Checked Then
             Me.picCollate.Image = picCollateImage.Image
+            Collate = True
         Else
             Me.picCollate.Image = picNotCollateImage.Image
+            Collate = False
         End If
 
         ' These values override the field defaults of 1.
@@ -206,18 +208,30 @@ Public Class FPrint
 
         ElseIf checkedValue = SelectedPages Then 'SelectedPages
 
+            Dim parsedPage As Integer
+            Dim invalidPage As Boolean = False
+
             If txtFromPage.Text.Trim <> String.Empty Then
                 ' An empty box keeps the value loaded from the printer settings.
-                FromPage = Int32.Parse(txtFromPage.Text)
+                If Int32.TryParse(txtFromPage.Text, parsedPage) Then
+                    FromPage = parsedPage
+                Else
+                    invalidPage = True
+                End If
             End If
 
             If txtToPage.Text.Trim <> String.Empty Then
-                ToPage = Int32.Parse(txtToPage.Text)
+                If Int32.TryParse(txtToPage.Text, parsedPage) Then
+                    ToPage = parsedPage
+                Else
+                    invalidPage = True
+                End If
             End If
 
             ' Both ends are checked against MinimumPage..MaximumPage. For example, with pages 1 to
             ' 5, a range of 0 to 3 is rejected.
-            If FromPage < MinimumPage _
+            If invalidPage _
+            Or FromPage < MinimumPage _
             Or FromPage > MaximumPage _
             Or ToPage < MinimumPage _
             Or ToPage > MaximumPage Then
