@@ -779,7 +779,7 @@ Public Class FWorkspace
                 ' view - all menu options disabled if Start page is the active tab
                 ToolStripMenuItemViewDesignView.Enabled = False
                 ToolStripMenuItemViewDocumentView.Enabled = False
-                ToolStripMenuItemViewDesignView.Enabled = False
+                ToolStripMenuItemViewAnswerSheetView.Enabled = False
 
                 ' tools
                 ToolStripMenuItemToolsSaveTestSettings.Enabled = False
@@ -1263,8 +1263,8 @@ Public Class FWorkspace
 
     ''' <summary>
     ''' Does nothing if a test with exactly this path string is already open or Open fails.
-    ''' Otherwise the test is keyed and titled by its file name without the folder, so that name
-    ''' must differ from every open test's key.
+    ''' Otherwise the test is keyed and titled by its file name without the folder, with a number
+    ''' appended when that name is already used by an open tab.
     ''' </summary>
     Public Sub OpenTest(ByVal strFilePath As String)
 
@@ -1276,6 +1276,10 @@ Public Class FWorkspace
         Dim page As Crownwood.DotNetMagic.Controls.TabPage
         Dim document As TestDocument
         Dim openDocument As TestDocument
+        Dim strTestKey As String = strFileName
+        Dim nCopy As Integer = 1
+        Dim boolKeyInUse As Boolean = True
+        Dim tp As Crownwood.DotNetMagic.Controls.TabPage
 
         ' before opening the file, first check to see if it is already open,
         ' if so display a message to the user and exit the sub
@@ -1297,7 +1301,19 @@ Public Class FWorkspace
 
         If Not boolFileOpened Then Exit Sub
 
-        TestDocuments.Add(document, strFileName)
+        ' tab titles equal the keys, so pick a title no open tab uses yet
+        Do While boolKeyInUse
+            boolKeyInUse = False
+            For Each tp In tabDocuments.TabPages
+                If tp.Title = strTestKey Then boolKeyInUse = True
+            Next
+            If boolKeyInUse Then
+                nCopy += 1
+                strTestKey = strFileName & " (" & nCopy & ")"
+            End If
+        Loop
+
+        TestDocuments.Add(document, strTestKey)
 
         ' flag so that SelectionChanging doesn't act while the test is opened
         m_blockOpeningEvents = True
@@ -1307,8 +1323,8 @@ Public Class FWorkspace
         ' create some space between tab and document area
         page.DockPadding.Top = 6
         page.DockPadding.Left = 2
-        page.Name = strFileName
-        page.Title = strFileName
+        page.Name = strTestKey
+        page.Title = strTestKey
         document.Dock = DockStyle.Fill
         page.Controls.Add(document)
         page.Visible = True
