@@ -92,9 +92,10 @@ Namespace ZallaLor.TalneRix
         ''' </summary>
         Public Sub Draw(ByVal objGraphics As Graphics)
             ' A 1-wide dark grey pen, so gridlines stand apart from the test's content.
-            Dim gridlinepen As New Pen(Color.DarkGray, 1)
+            Using gridlinepen As New Pen(Color.DarkGray, 1)
 
-            objGraphics.DrawLine(gridlinepen, Me.X1, Me.Y1, Me.X2, Me.Y2)
+                objGraphics.DrawLine(gridlinepen, Me.X1, Me.Y1, Me.X2, Me.Y2)
+            End Using
         End Sub
 
     End Class
