@@ -134,7 +134,7 @@ Public Class ItemFillBlank
       Dim objDuplicate As New ItemFillBlank
       objDuplicate.Text = Text
       objDuplicate.Answer = Answer
-      objDuplicate.Words = Words
+      objDuplicate.Words.Items.AddRange(Words.Items)
       objDuplicate.Marks = Marks
       objDuplicate.IsActive = IsActive
       objDuplicate.QuestionImage = QuestionImage
