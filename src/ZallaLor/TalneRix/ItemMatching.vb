@@ -291,6 +291,10 @@ Namespace ZallaLor.TalneRix
                 Next
             Next
 
+            For i = lstItems.Items.Count To 14
+                RightColumn(i) = String.Empty
+            Next
+
             lstItems = Nothing
         End Sub
     End Class
