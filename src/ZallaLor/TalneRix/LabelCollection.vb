@@ -66,9 +66,9 @@ Public Class LabelCollection
         If key <> vbNullString Then
             For Each objFieldSet In Me
                 If objFieldSet.Key = key Then
-                    ' The removal uses the position stored in the label's Index, not the position
-                    ' where the loop found it.
-                    jj = objFieldSet.Index
+                    ' The removal uses the label's current position in the list, not the position
+                    ' stored in its Index.
+                    jj = Me.List.IndexOf(objFieldSet)
 
                     ' Check to see if there is a label at the supplied index.
                     If jj > Me.Count - 1 Or jj < 0 Then
