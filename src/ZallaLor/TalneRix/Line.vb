@@ -197,6 +197,7 @@ Public Class Line
             ' The pen width also scales with zoom. For example, Width 2 at zoom 1.5 gives a 3-unit
             ' pen.
             objGraphics.DrawLine(objPen, startX, startY, endX, endY)
+            objPen.Dispose()
 
         End If
     End Sub
