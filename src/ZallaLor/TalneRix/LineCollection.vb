@@ -64,9 +64,9 @@ Public Class LineCollection
         If key <> vbNullString Then
             For Each objLine In Me
                 If objLine.Key = key Then
-                    ' The removal uses the position stored in the line's Index, not the position
-                    ' where the loop found it.
-                    jj = objLine.Index
+                    ' The removal uses the line's current position in the list, not the
+                    ' position stored in its Index.
+                    jj = Me.List.IndexOf(objLine)
 
                     ' Check to see if there is a line at the supplied index.
                     If jj > Me.Count - 1 Or jj < 0 Then
