@@ -169,7 +169,7 @@ Public Class SpellCheck
                 txtCheck.SelectionLength = objBadWord.GetWord.Length
                 txtCheck.SelectionColor = System.Drawing.Color.Black
                 txtCheck.SelectedText = objChangeAllItem.NewWord
-                mintStartPosition = Utilities.PreviewSpellChecker.currentBadWordStart + mstrNewWord.Length - 1
+                mintStartPosition = Utilities.PreviewSpellChecker.currentBadWordStart + objChangeAllItem.NewWord.Length - 1
                 CheckString()
                 Exit Sub
             End If
@@ -326,7 +326,6 @@ Public Class SpellCheck
         'Resume the spell checking
         mintStartPosition = 0 'Start rechecking from the beginning
         CheckString()
-        Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
