@@ -43,8 +43,8 @@ Partial Public Class StartPage
                 PictureBoxWatermark.Visible = False
                 Return
             End If
-            ' The floor is compared before the 10 pixel margin is subtracted.
-            If pnlBorder.Width - PictureBoxWatermark.Width < 460 Then
+            ' The floor is compared after the 10 pixel margin is subtracted.
+            If pnlBorder.Width - PictureBoxWatermark.Width - 10 < 460 Then
                 PictureBoxWatermark.Left = 460
             Else
                 PictureBoxWatermark.Left = pnlBorder.Width - PictureBoxWatermark.Width - 10
@@ -103,11 +103,15 @@ Partial Public Class StartPage
     End Sub
 
     Private Sub lnkLeastYouNeedToKnow_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim dia As New Diagram : dia.ShowDialog()
+        Using dia As New Diagram
+            dia.ShowDialog()
+        End Using
     End Sub
 
     Private Sub picThumbnailDiagram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim dia As New Diagram : dia.ShowDialog()
+        Using dia As New Diagram
+            dia.ShowDialog()
+        End Using
 
     End Sub
     Private Sub picThumbnailTutorial1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
