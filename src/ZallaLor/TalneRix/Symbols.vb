@@ -81,7 +81,9 @@ Public Class Symbols
     ''' </summary>
     Private Sub DrawGrid()
         'Create the image
+        Dim objOldImage As Image = picGrid.Image
         picGrid.Image = New Bitmap(picGrid.Width, picGrid.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+        If objOldImage IsNot Nothing Then objOldImage.Dispose()
 
         'Get the graphics
         Dim gr As Graphics = Graphics.FromImage(picGrid.Image)
@@ -92,6 +94,7 @@ Public Class Symbols
         For Each objRow As CRow In Rows
             objRow.Draw(gr)
         Next
+        gr.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
