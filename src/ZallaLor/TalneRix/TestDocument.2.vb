@@ -461,6 +461,8 @@ Partial Public Class TestDocument
             ' questions.
             .Close()
 
+            Return True
+
         End With
 
     End Function
@@ -489,6 +491,7 @@ Partial Public Class TestDocument
                 objXmlDoc.Load(objFileStream)
             Catch ex As Exception
                 'Error loading document
+                m_blnTestLoading = False
                 objFileStream.Close()
                 ' A file that is not well-formed XML makes Open return False. The stream is closed
                 ' here and again in Finally, which FileStream allows.
@@ -844,6 +847,9 @@ Partial Public Class TestDocument
                 Case "List"
                     objDataItem = New ItemList()
                     objDataItem.OpenLegacy(iteratorChild)
+                Case Else
+                    iteratorChild.Current.MoveToParent()
+                    Continue While
             End Select
             DataItems.Add(objDataItem)
             ' This moves the navigator from the attribute back to the item element, so the next
