@@ -312,11 +312,13 @@ Partial Public Class TestDocument
     ''' </summary>
     Private Sub InsertSymbol()
         Dim frmSymbols As New Symbols
-        frmSymbols.ShowDialog()
+        If frmSymbols.ShowDialog() <> Windows.Forms.DialogResult.Cancel _
+           AndAlso frmSymbols.SymbolToAdd <> String.Empty Then
+            Clipboard.SetDataObject(frmSymbols.SymbolToAdd)
 
-        Clipboard.SetDataObject(frmSymbols.SymbolToAdd)
-
-        CurrentUTestItem.CurrentTextBox.Paste()
+            CurrentUTestItem.CurrentTextBox.Paste()
+        End If
+        frmSymbols.Dispose()
     End Sub
 
     ''' <summary>
@@ -338,6 +340,7 @@ Partial Public Class TestDocument
             Dim listBoxItems As ListBox
 
             If dlgResult = Windows.Forms.DialogResult.Cancel Then
+                frmRandomize.Dispose()
                 Exit Sub
             End If
 
@@ -431,6 +434,7 @@ Partial Public Class TestDocument
             ShowItem()
 
             SetChangeSwitches()
+            frmRandomize.Dispose()
         End If
     End Sub
 
@@ -625,6 +629,7 @@ Partial Public Class TestDocument
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Then
 
             If ListViewDesignTestItems.SelectedItems.Count = 1 Then
+                UpdateCurrentUTestItem()
                 m_currentDataItem = ListViewDesignTestItems.SelectedItems(0).Index
                 ShowItem()
             End If
@@ -727,6 +732,7 @@ Partial Public Class TestDocument
             Dim testItem As DataItem
 
             If intRemIndex > 0 Then
+                UpdateCurrentUTestItem()
 
                 For i = 0 To Me.ListViewDesignTestItems.SelectedItems.Count - 1
                     intRemIndex = Me.ListViewDesignTestItems.SelectedItems.Item(i).Index
@@ -792,6 +798,7 @@ Partial Public Class TestDocument
 
             ' If item is not the last item in the list.
             If intLastInsertIndex < Me.ListViewDesignTestItems.Items.Count - 1 Then
+                UpdateCurrentUTestItem()
 
                 ' Working bottom-up keeps lower items out of the way. Example: selected 2 and 3
                 ' first move 3 to 4, then 2 to 3.
