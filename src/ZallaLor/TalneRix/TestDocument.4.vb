@@ -505,7 +505,10 @@ Namespace ZallaLor.TalneRix
       Me.picPrintView.Width = CInt(lngWidth * Document.PageZoom)
       Me.picPrintView.Height = CInt(lngHeight * Document.PageZoom)
       ' The bitmap is sized from the already rounded control size, so the two always match.
+      If DocumentGraphics IsNot Nothing Then DocumentGraphics.Dispose()
+      Dim oldDocumentImage As Image = Me.picPrintView.Image
       Me.picPrintView.Image = New Bitmap(Me.picPrintView.Width, Me.picPrintView.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+      If oldDocumentImage IsNot Nothing Then oldDocumentImage.Dispose()
 
       'Get the new graphics object that is to be drawn on in the document view
       DocumentGraphics = Graphics.FromImage(Me.picPrintView.Image)
@@ -712,7 +715,10 @@ Namespace ZallaLor.TalneRix
       'Set up the picture to display as full screen device independent bitmap as we always draw full screen
       Me.picAnswerSheet.Width = CInt(lngWidth * AnswerSheet.PageZoom)
       Me.picAnswerSheet.Height = CInt(lngHeight * AnswerSheet.PageZoom)
+      If AnswerSheetGraphics IsNot Nothing Then AnswerSheetGraphics.Dispose()
+      Dim oldAnswerSheetImage As Image = Me.picAnswerSheet.Image
       Me.picAnswerSheet.Image = New Bitmap(Me.picAnswerSheet.Width, Me.picAnswerSheet.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+      If oldAnswerSheetImage IsNot Nothing Then oldAnswerSheetImage.Dispose()
 
       'Get the new graphics object that is to be drawn on in the Answer Sheet View
       AnswerSheetGraphics = Graphics.FromImage(Me.picAnswerSheet.Image)
