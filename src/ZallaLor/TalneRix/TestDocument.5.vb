@@ -133,10 +133,24 @@ Partial Public Class TestDocument
     Private Sub PropertyGridLayout()
         Dim g As GridItem, g1 As GridItem, g2 As GridItem
         Try
-            ' This walk climbs at most two levels from the selection before applying the saved
+            ' This walk climbs at most four levels from the selection before applying the saved
             ' expanded states. The exact label matches below must agree with the ones used when
             ' saving.
             g2 = PropertyGrid.SelectedGridItem
+            Try
+                g = TryCast(g2.Parent, GridItem)
+            Catch ex As Exception
+                Return
+            End Try
+
+            If g IsNot Nothing Then g2 = g2.Parent
+            Try
+                g = TryCast(g2.Parent, GridItem)
+            Catch ex As Exception
+                Return
+            End Try
+
+            If g IsNot Nothing Then g2 = g2.Parent
             Try
                 g = TryCast(g2.Parent, GridItem)
             Catch ex As Exception
