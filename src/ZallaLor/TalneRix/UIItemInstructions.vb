@@ -63,6 +63,7 @@ Public Class UIItemInstructions
         ' PictureBox1 is hidden and only holds the example image for this dialog.
         exampleWindow.PictureBox.Image = PictureBox1.Image
         exampleWindow.ShowDialog()
+        exampleWindow.Dispose()
     End Sub
 
     Private Sub ToolStripButtonUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonUpdate.Click
