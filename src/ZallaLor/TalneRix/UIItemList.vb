@@ -211,12 +211,13 @@ Public Class UIItemList
     End Sub
 
     Private Sub ShowHelpBalloon()
-        Dim dlg As New ExampleWindow
+        Using dlg As New ExampleWindow
 
-        ' PictureBox1 is hidden and only supplies the example image from resources for the modal
-        ' dialog.
-        dlg.PictureBox.Image = Me.PictureBox1.Image
-        dlg.ShowDialog()
+            ' PictureBox1 is hidden and only supplies the example image from resources for the modal
+            ' dialog.
+            dlg.PictureBox.Image = Me.PictureBox1.Image
+            dlg.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
