@@ -92,6 +92,7 @@ Public Class UIItemMultipleChoice
         ' PictureBox1 is hidden on this panel and holds only the help example picture.
         dlgBalloon.PictureBox.Image = Me.PictureBox1.Image
         dlgBalloon.ShowDialog()
+        dlgBalloon.Dispose()
     End Sub
 
     ''' <summary>
