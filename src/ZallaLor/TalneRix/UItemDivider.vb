@@ -30,6 +30,7 @@ Public Class UItemDivider : Inherits UTestItem
         Dim objHelpDialog As New ExampleWindow
         objHelpDialog.PictureBox.Image = PictureBox1.Image
         objHelpDialog.ShowDialog()
+        objHelpDialog.Dispose()
 
     End Sub
 #End Region
