@@ -82,6 +82,7 @@ Public Class UItemLongAnswer
         ' PictureBox1 is hidden and only holds the example image.
         eWindow.PictureBox.Image = Me.PictureBox1.Image
         eWindow.ShowDialog()
+        eWindow.Dispose()
     End Sub
 
     Private Sub ToolStripButtonPicture_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStripButtonPicture.Click
