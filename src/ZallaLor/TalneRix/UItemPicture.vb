@@ -63,6 +63,7 @@ Partial Public Class UItemPicture
         ' The example image comes from the hidden PictureBox1.
         udtWindow.PictureBox.Image = Me.PictureBox1.Image
         udtWindow.ShowDialog()
+        udtWindow.Dispose()
     End Sub
 
     Private Sub ToolStripButtonPicture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButtonPicture.Click
