@@ -108,6 +108,7 @@ Public Class UItemSectionTitle
         ' PictureBox1 stays hidden and only holds the example image for this dialog.
         objExampleWindow.PictureBox.Image = PictureBox1.Image
         objExampleWindow.ShowDialog()
+        objExampleWindow.Dispose()
     End Sub
 
     Private Sub ToolStripButtonUpdate_Click(ByVal sender As System.Object, _
