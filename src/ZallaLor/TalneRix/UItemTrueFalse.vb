@@ -107,6 +107,7 @@ Public Class UItemTrueFalse
         ' PictureBox1 is never shown; it only holds the example image.
         objFrmExampleWindow.PictureBox.Image = Me.PictureBox1.Image
         objFrmExampleWindow.ShowDialog()
+        objFrmExampleWindow.Dispose()
     End Sub
 
     Private Sub txtMarks_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarks.TextChanged
