@@ -99,7 +99,7 @@ Partial Public Class UTestItem
 
             Cursor.Current = Cursors.WaitCursor
 
-            Dim pEditor As FPictureEditor = New FPictureEditor
+            Using pEditor As FPictureEditor = New FPictureEditor
 
             If img IsNot Nothing Then
                 pEditor.OriginalImage = img
@@ -125,6 +125,7 @@ Partial Public Class UTestItem
             Else
                 Return img
             End If
+            End Using
 
         Catch ex As Exception
             ExceptionHandler.HandleException(ex)
@@ -176,9 +177,9 @@ Public Class UTestItemCollection
             Dim item As UTestItem
             For Each item In Me
                 If item.Key = key Then
-                    ' The removal position is the item's stored Index, not its position in this
-                    ' loop.
-                    Dim index As Integer = item.Index
+                    ' The removal position is the item's current position in the list, not its
+                    ' stored Index.
+                    Dim index As Integer = List.IndexOf(item)
                     If index > Count - 1 Or index < 0 Then
                         MessageBox.Show(My.Resources.stringIndexNotValid, My.Application.Info.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Utilities.GetMessageBoxOptions)
                         Exit Sub
