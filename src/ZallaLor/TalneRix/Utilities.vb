@@ -1260,6 +1260,9 @@ Module Utilities
 
             Else
                 objColor = Color.FromName(strColor)
+                If Not objColor.IsKnownColor Then
+                    Return False
+                End If
 
             End If
 
@@ -2029,7 +2032,7 @@ Module Utilities
 
         ' set the one-time spell check dictionary settings
         m_spellingDictionaryFilePath = dictionaryFilePath
-        m_spellingLanguageParser = GetLanguageParser(FWorkspace.ApplicationSettings.Dictionary)
+        m_spellingLanguageParser = GetLanguageParser(If(dictionaryFound, FWorkspace.ApplicationSettings.Dictionary, CStr(availableDictionaries(0))))
         m_spellingUserDictionaryFilePath = AcquireApplicationDataPath() + "\user.dict"
 
         ' setup the spell checker 
@@ -2072,6 +2075,7 @@ Module Utilities
         End If
 
         ' we are done with spellCheckDialog, so release it
+        spellCheckDialog.Dispose()
         spellCheckDialog = Nothing
     End Sub
 
@@ -2223,6 +2227,7 @@ Module Utilities
             intHeight = CInt(objGraphics.DpiY * objImage.Height / objImage.VerticalResolution)
             objBitMap = New Bitmap(intWidth, intHeight, objGraphics)
             objGraphics.Dispose()
+            objTextBox.Dispose()
 
             objGraphics = Graphics.FromImage(objBitMap)
             objGraphics.Clear(Color.White)
@@ -2371,6 +2376,7 @@ Module Utilities
                 bytes = Convert.FromBase64String(base64)
                 ms = New MemoryStream(bytes)
                 img = New Bitmap(ms)
+                ms = Nothing
                 Return img
 
             Catch exANE As ArgumentNullException
