@@ -45,6 +45,7 @@ Namespace ZallaLor.TalneRix
                     t += Picture.Image.Height + elementSpacing
 
                 Catch x As ArgumentException
+                    Picture.Image = Nothing
 
                 Catch x As NullReferenceException
 
