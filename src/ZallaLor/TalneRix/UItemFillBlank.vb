@@ -39,6 +39,7 @@ Public Class UItemFillBlank
         Me.txtQuestion.Text = objDataItemFillBlank.Text
         Me.txtAnswer.Text = objDataItemFillBlank.Answer
         Words = objDataItemFillBlank.Words
+        m_intEditNumbering = Words.Items.Count
 
         ' Without an image, QuestionImage and the thumbnail keep whatever they held before.
         If Not objDataItemFillBlank.QuestionImage Is Nothing Then
@@ -113,10 +114,11 @@ Public Class UItemFillBlank
 
     ' Show example window 
     Private Sub ShowHelpBalloon()
-        Dim objExampleWindow As New ExampleWindow()
-        ' PictureBox1 is hidden and only holds the example image shown here.
-        objExampleWindow.PictureBox.Image = PictureBox1.Image
-        objExampleWindow.ShowDialog()
+        Using objExampleWindow As New ExampleWindow()
+            ' PictureBox1 is hidden and only holds the example image shown here.
+            objExampleWindow.PictureBox.Image = PictureBox1.Image
+            objExampleWindow.ShowDialog()
+        End Using
     End Sub
 
     'Handle Marks Update Events
