@@ -769,6 +769,7 @@ Namespace Jalbebex.TalneRix
                                      MessageBoxIcon.Exclamation)
                     End Try
                 End If
+                dlg.Dispose()
             Catch ex As Exception
                 MExceptionHandler.HandleException(m_strModuleName, ex)
             End Try
