@@ -231,6 +231,32 @@ Public Class DesignViewTests
                          Assert.Equal(arrPairs(i, 0), it.LeftColumn(i))
                          Assert.Equal(arrPairs(i, 1), it.RightColumn(Integer.Parse(it.Match(i)) - 1))
                      Next
+                     ' With row 2 left empty, no answer may show twice, after Randomize or Randomize Items.
+                     Dim arrAnswers As String() = {"bark", "moo", "quack"}
+                     For intRun As Integer = 1 To 2
+                         Dim gap As UItemMatching = Add(t, "Matching")
+                         gap.txtLeft1.Text = "dog" : gap.txtRight1.Text = "bark"
+                         gap.txtLeft3.Text = "cow" : gap.txtRight3.Text = "moo"
+                         gap.txtLeft4.Text = "duck" : gap.txtRight4.Text = "quack"
+                         Dim lstRight As IEnumerable(Of String)
+                         If intRun = 1 Then
+                             gap.btnRandomize.PerformClick()
+                             lstRight = {gap.txtRight1, gap.txtRight2, gap.txtRight3, gap.txtRight4}.Select(Function(r) r.Text)
+                         Else
+                             For Each objRow As ListViewItem In t.ListView1.Items
+                                 objRow.Selected = objRow.Index = 2
+                             Next
+                             Ui.Answer = Function(f)
+                                             CType(f, FRandomize).chkTestItems.Checked = False
+                                             CType(f, FRandomize).chkMatchElements.Checked = True
+                                             Return Ui.Press(f, "OK")
+                                         End Function
+                             Menu("btnRandomizeItems")
+                             Ui.Answer = Nothing
+                             lstRight = CType(t.DataItems.Item(2), CItemMatching).RightColumn
+                         End If
+                         Assert.Equal(arrAnswers, lstRight.Where(Function(r) r <> "").OrderBy(Function(r) r))
+                     Next
                  End Sub)
     End Sub
 

@@ -94,6 +94,10 @@ Public Class FileTests
     <Fact>
     Public Sub OpenRefusesAnOpenTestAndAFileThatIsNoTest()
         Dim strTest As String = SaveNewTest("open.tst")
+        CloseSelected()
+        Dim strSameName As String = Path.Combine(Directory.CreateDirectory(Path.Combine(m_strFolder, "other")).FullName, "open.tst")
+        File.Copy(strTest, strSameName)
+        OpenFile(strTest)
         Dim strNotes As String = Path.Combine(m_strFolder, "notes.tst")
         File.WriteAllText(strNotes, "not a test")
         Dim intTabs As Integer = Ui.Run(Function() m_objWorkspace.tabDocuments.TabPages.Count)
@@ -101,6 +105,10 @@ Public Class FileTests
         Answer(strTest, "OK")
         Click("btnOpen")
         Assert.Contains("Test is already open.", m_lstSeen(1))
+        ' Tabs and tests are found by file name, so another test of that name would be mistaken for this one.
+        Answer(strSameName, "OK")
+        Click("btnOpen")
+        Assert.Contains("A test with the same file name is already open.", m_lstSeen(1))
         Answer(strNotes, "OK")
         Click("btnOpen")
         Assert.Equal(2, m_lstSeen.Count)

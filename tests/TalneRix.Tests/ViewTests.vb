@@ -116,6 +116,18 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub ASectionThatStartsANewPageAtTheTopLeavesNoBlankPage()
+        WithNewTest(Sub(t)
+                        AddItem(t, "Section Title", "txtSectionTitle", "Part A", "chkNewPage", "")
+                        AddItem(t, "Short Answer", "txtQuestion", "Name a planet.")
+                        t.TabControl.SelectedTab = t.pgPrintView
+
+                        Assert.Equal(1, t.Document.Pages.Count)
+                        Assert.Equal(2, t.Document.Pages(0).Items.Count)
+                    End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AnswerSheetViewHasARowForEachAnsweredItem()
         WithNewTest(Sub(t)
                         AddEveryKind(t)
