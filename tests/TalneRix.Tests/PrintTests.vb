@@ -236,7 +236,7 @@ Public Class PrintTests
 
     <Fact>
     Public Sub PrintRangeBeyondTheLastPageIsRefusedAndTheDialogStaysOpen()
-        Dim objTo As New Queue(Of String)({"9", "3"})
+        Dim objTo As New Queue(Of String)({"9", "1", "3"})
         Dim strWarning As String = Nothing
         Ui.Answer = Function(f)
                         If TypeOf f Is FPrint Then
