@@ -59,8 +59,8 @@ Public Class CChoiceElement
             'Add the ellipse.
             Me.Ellipse = New CEllipse(String.Empty, intEllipseSize, objColor, objKeyColor, blnEllipseVisible, blnAnswer)
 
-            'Calculate the available text width by deducting the ellipse width, the element number width, and 5 pixels for spacing. 
-            intAvailWidth -= NumberLabel.Width + Ellipse.Width + 5
+            'Calculate the available text width by deducting the indent at which SetLocation places the text.
+            intAvailWidth -= 2 + CInt(Ellipse.Width * 1.5) * 2
 
             'Add the text element.
             Me.TextLabel = New CLabel(strText, objFont, objColor, intAvailWidth)
