@@ -267,10 +267,9 @@ Public Class CDocLongAnswer
             'Loop through the lines
             For i = 0 To Me.Lines.Count - 1
 
-                ' Placement stops once the top passes 10 units above the footer, and lines not
-                ' reached keep their earlier coordinates. The check runs before advancing, so the
-                ' last placed line can land up to one row past that limit.
-                If intTmpTop > intFooterTop - 10 Then
+                ' Placement stops before a line would pass 10 units above the footer, and lines
+                ' not reached keep their earlier coordinates.
+                If intTmpTop + intLineHeight + If(i = 0, 0, intElementSpacing) > intFooterTop - 10 Then
                     Return
                 End If
 
