@@ -27,6 +27,7 @@ Partial Public Class TestDocument
 
                 ' Cancelling leaves the order and contents untouched.
                 If LDialogResult = Windows.Forms.DialogResult.Cancel Then
+                    objRand.Dispose()
                     Exit Sub
                 End If
 
@@ -83,6 +84,7 @@ Partial Public Class TestDocument
                         End If
                     Next
                 End If
+                objRand.Dispose()
 
 
                 'replace items in collection
@@ -455,6 +457,7 @@ Partial Public Class TestDocument
                 ' The first selected row must not already be at the top. Otherwise nothing
                 ' changes.
                 If intLastPosition > 0 Then
+                    UpdateCurrentItem()
 
                     ' Rows are moved from the top down so a block keeps its shape. With rows 2 and
                     ' 3 selected, 2 goes to 1 and then 3 goes to 2.
@@ -504,6 +507,7 @@ Partial Public Class TestDocument
                 Dim intArray() As Integer = Nothing
 
                 If intLastPosition < Me.ListView1.Items.Count - 1 Then
+                    UpdateCurrentItem()
 
                     ' Selected rows are moved from the bottom up so a moving row never lands on a
                     ' row that has not moved yet. With rows 4 and 5 selected, 5 goes to 6 first
