@@ -372,8 +372,8 @@ Partial Public Class TestDocument
             Dim parent As Object
             Dim p As System.Windows.Forms.GridItem
 
-            ' This climbs at most two levels from the selected item. If nothing is selected,
-            ' reading Parent throws and the layout is left as it is.
+            ' This climbs at most four levels from the selected item, as the saving does. If nothing
+            ' is selected, reading Parent throws and the layout is left as it is.
             currentItem = PropertyGrid1.SelectedGridItem
             Try
                 parent = currentItem.Parent
@@ -393,6 +393,9 @@ Partial Public Class TestDocument
             If TypeOf parent Is System.Windows.Forms.GridItem Then
                 currentItem = currentItem.Parent
             End If
+            For intClimb As Integer = 1 To 2
+                If TypeOf currentItem.Parent Is System.Windows.Forms.GridItem Then currentItem = currentItem.Parent
+            Next
 
 
             ' Each expanded state is applied only where a label matches exactly. Sections without
