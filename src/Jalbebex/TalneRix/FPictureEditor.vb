@@ -341,7 +341,9 @@ Public Class FPictureEditor
 					' handler; a missing file is skipped silently.
 					OriginalImage = Image.FromFile(strFileName, True)
 					If OriginalImage.Height > 800 Or OriginalImage.Width > 800 Then
+						Dim imgLoaded As Image = OriginalImage
 						OriginalImage = ReduceImage(OriginalImage)
+						imgLoaded.Dispose()
 					End If
 					PictureBox.Image = OriginalImage
 					ImageWidth = PictureBox.Image.Width
@@ -376,6 +378,7 @@ Public Class FPictureEditor
 			Dim newRect As New RectangleF(0, 0, newWidth, newHeight)
 			Dim g As Graphics = Graphics.FromImage(newImage)
 			g.DrawImage(oldImage, newRect, oldRect, GraphicsUnit.Pixel)
+			g.Dispose()
 			Return newImage
 		Catch ex As Exception
 			MExceptionHandler.HandleException(Me.Name, ex)

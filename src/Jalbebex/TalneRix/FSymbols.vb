@@ -100,15 +100,18 @@ Public Class FSymbols
     ''' </summary>
     Private Sub DrawGrid()
         Try
+            Dim imgOld As Image = Me.picGrid.Image
             Me.picGrid.Image = New Bitmap(Me.picGrid.Width, _
                                          Me.picGrid.Height, _
                                          Imaging.PixelFormat.Format32bppRgb)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
             Dim g As Graphics = Graphics.FromImage(Me.picGrid.Image)
             g.Clear(Color.White)
 
             For Each row As CRow In Rows
                 row.Draw(g)
             Next
+            g.Dispose()
         Catch exc As System.Exception
             MExceptionHandler.HandleException(Me.Name, exc)
         End Try

@@ -1406,6 +1406,7 @@ Module MUtilities
                 End If
             End If
 
+            objSpellCheck.Dispose()
             objSpellCheck = Nothing
         Catch oException As Exception
             MExceptionHandler.HandleException(m_strModuleName, oException)
