@@ -484,6 +484,10 @@ Public Class DesignViewTests
                      Menu("btnMoveItemDown")
                      Assert.Equal({"List", "Instructions", "Order"}, t.DataItems.Cast(Of CDataItem).Select(Function(d) d.Type))
                      Assert.IsType(Of UItemOrder)(Editor(t))
+                     ' What was typed into the shown item moves with it.
+                     CType(Editor(t), UItemOrder).txtQuestion.Text = "Put in order."
+                     Menu("btnMoveItemUp")
+                     Assert.Equal("Put in order.", CType(t.DataItems.Item(1), CItemOrder).Text)
                  End Sub)
     End Sub
 
