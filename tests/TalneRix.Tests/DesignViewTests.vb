@@ -7,7 +7,7 @@ Imports DevComponents.DotNetBar
 Imports Jalbebex.TalneRix
 Imports Xunit
 
-''' <summary>The Design View jobs (JOBS.md 5.C), each through TestDocument and its item editors.</summary>
+''' <summary>The Design View jobs, each through TestDocument and its item editors.</summary>
 Public Class DesignViewTests
 
     Private Shared ReadOnly Kinds As String() = {"Fill-in-the-Blanks", "List", "Long Answer", "Matching",

@@ -7,7 +7,7 @@ Imports Jalbebex.TalneRix
 Imports Xunit
 
 ''' <summary>
-''' The test-file jobs (JOBS.md J2, J5-J14): new, open, save, save as, close, switching tests, exit,
+''' The test-file jobs: new, open, save, save as, close, switching tests, exit,
 ''' the command-line file, the backup timer and the test-settings template, run from the
 ''' workspace's menu items as the program joins them. Dialogs are answered as a user would: a file
 ''' dialog gets a file name and its Save/Open button, a message box the named button.
@@ -47,7 +47,7 @@ Public Class FileTests
         Assert.Equal(ns + "Test", objDoc.Root.Name)
         Assert.NotEmpty(objDoc.Root.Element(ns + "DocumentProperties").Elements())
         Assert.NotEmpty(objDoc.Root.Element(ns + "AnswerSheetFooterProperties").Elements())
-        ' Attributes in written order, then child elements, per kind (JOBS.md section 4).
+        ' Attributes in written order, then child elements, per kind.
         Dim objLayout As New Dictionary(Of String, String) From {
             {"Multiple Choice", "Type Text Marks IsActive|Choices QuestionImage"}, {"True False", "Type Text Marks IsActive|Choices QuestionImage"},
             {"Short Answer", "Type Text Answer Lines Marks IsActive|QuestionImage"}, {"Long Answer", "Type Text Answer PageSize Marks IsActive|QuestionImage"},

@@ -7,7 +7,7 @@ Imports Jalbebex.TalneRix
 Imports Xunit
 
 ''' <summary>
-''' Page setup and printing (J46, J47, J50, J51) on the CUPS PDF printer the README sets up: each
+''' Page setup and printing on the CUPS PDF printer the README sets up: each
 ''' print job lands as a PDF in the PDF folder of the user's home, read back with pdftotext.
 ''' </summary>
 Public Class PrintTests

@@ -5,7 +5,7 @@ Imports Com.Keyoti.RapidSpell
 Imports Jalbebex.TalneRix
 Imports Xunit
 
-''' <summary>Spell check (J39): F7 through TestDocument and the item editors, and the rules FSpellCheck rests on.</summary>
+''' <summary>Spell check: F7 through TestDocument and the item editors, and the rules FSpellCheck rests on.</summary>
 Public Class SpellCheckTests
 
     ''' <summary>The bad words the Check Spelling dialog showed, in order.</summary>

@@ -98,7 +98,7 @@ Public Class CDocOrder
                 intHeight += Me.Pictures.Item("question").Image.Height + intElementSpacing
             End If
 
-            ' ISSUE 827 - make the order elements maxitemwidth based on order answers, not the List Items.
+            ' Make the order elements maxitemwidth based on order answers, not the List Items.
             Dim intItem As Integer = 0
             Dim intItemWidth As Integer = 0
             Dim intMaxItemWidth As Integer = 0
