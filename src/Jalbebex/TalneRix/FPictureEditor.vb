@@ -317,7 +317,6 @@ Public Class FPictureEditor
 	End Sub
 
 	Private Sub OpenPicture()
-		Dim intRepsonse As Integer = 0
 		Try
 			Dim fileDialog As New OpenFileDialog
 			fileDialog.Filter = "Pictures (*.bmp;*.gif;*.jpg;*.png;*.tif;*.wmf;*.emf)|*.bmp;*.gif;*.jpg;*.jpeg;*.png;*.tif;*.tiff;*.wmf;*.emf"

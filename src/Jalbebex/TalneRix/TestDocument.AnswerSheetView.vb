@@ -70,16 +70,16 @@ Partial Public Class TestDocument
 
     Private Sub GetAnswerSheetGraphics()
         Try
-            Dim lngHeight As Integer
-            Dim lngWidth As Integer
+            Dim intHeight As Integer
+            Dim intWidth As Integer
 
-            lngWidth = AnswerSheet.Properties.BoundsWidth
-            lngHeight = AnswerSheet.Properties.BoundsHeight
+            intWidth = AnswerSheet.Properties.BoundsWidth
+            intHeight = AnswerSheet.Properties.BoundsHeight
 
             ' The picture size is the sheet bounds times the zoom, rounded to an Integer. For
             ' example, 850 × 1.5 gives 1275 pixels.
-            picAnswerSheet.Width = CType(lngWidth * AnswerSheet.PageZoom, Integer)
-            picAnswerSheet.Height = CType(lngHeight * AnswerSheet.PageZoom, Integer)
+            picAnswerSheet.Width = CType(intWidth * AnswerSheet.PageZoom, Integer)
+            picAnswerSheet.Height = CType(intHeight * AnswerSheet.PageZoom, Integer)
 
             ' A new bitmap and Graphics are made for each rebuild because the size follows the
             ' zoom. A zero width or height makes the Bitmap constructor throw, and the handler
