@@ -121,7 +121,7 @@ Public Class CDocumentItemCollection
                     For Each DocumentItem As CDocumentItem In Me
                         'If we find an item with a matching key, return it.
                         If DocumentItem.Key = strKey Then
-                            Return CType(DocumentItem, CDocumentItem)
+                            Return DocumentItem
                         End If
                     Next
 

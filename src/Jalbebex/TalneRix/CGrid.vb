@@ -488,7 +488,7 @@ Namespace Jalbebex.TalneRix
 
                         For Each objGridLine In Me
                             If objGridLine.Key = strKey Then
-                                Return CType(objGridLine, CGridLine)
+                                Return objGridLine
                             End If
                         Next objGridLine
                     End If

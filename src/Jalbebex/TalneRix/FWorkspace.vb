@@ -292,11 +292,11 @@ Public Class FWorkspace
             Me.Left = ApplicationSettings.AppWindow.Left
             Me.Top = ApplicationSettings.AppWindow.Top
 
-            ' Both 1 and 2 reopen maximized, so the window never starts minimized; any other value
-            ' gives Normal with the saved bounds.
-            If ApplicationSettings.AppWindow.WindowState = 2 Then
+            ' Maximized and Minimized both reopen maximized, so the window never starts minimized;
+            ' any other value gives Normal with the saved bounds.
+            If ApplicationSettings.AppWindow.WindowState = FormWindowState.Maximized Then
                 WindowState = FormWindowState.Maximized
-            ElseIf ApplicationSettings.AppWindow.WindowState = 1 Then
+            ElseIf ApplicationSettings.AppWindow.WindowState = FormWindowState.Minimized Then
                 WindowState = FormWindowState.Maximized
             Else
                 WindowState = FormWindowState.Normal

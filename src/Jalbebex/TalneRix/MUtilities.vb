@@ -1259,7 +1259,7 @@ Module MUtilities
             Dim objPrintDoc As PrintDocument = New PrintDocument()
 
             Try
-                ZallaLor.PrintAdjust.FixPrinterSettings(CType(objPrintDoc.PrinterSettings, System.Drawing.Printing.PrinterSettings))
+                ZallaLor.PrintAdjust.FixPrinterSettings(objPrintDoc.PrinterSettings)
             Catch oException As Exception
                 'I beleive there has been an issue reported in being denied
                 'write access to the user profile when using the PrintAdjust API.
