@@ -240,15 +240,11 @@ Public Class UItemMatching
             Next
 
             For i = 0 To 14
-                rightTB(i).Text = arrNewText(i)
-            Next
-
-            For i = 0 To 14
-                ' Empty right boxes are left out, so the list can hold fewer than 15 entries. Only
+                ' Empty right texts are left out, so the list can hold fewer than 15 entries. Only
                 ' the first Count boxes receive entries, and the rest are cleared.
-                If rightTB(i).Text <> String.Empty Then
+                If arrNewText(i) <> String.Empty Then
                     objMatching = New CMatchingItem
-                    objMatching.Right = rightTB(i).Text.Trim
+                    objMatching.Right = arrNewText(i).Trim
                     ' Each entry remembers which row it now sits beside, with the trailing dot
                     ' stripped, so "10." becomes "10". After shuffling, this is how the entry's
                     ' base row is found again.
