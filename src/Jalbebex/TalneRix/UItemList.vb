@@ -14,7 +14,7 @@ Public Class UItemList
 
     Public Sub New()
         MyBase.New()
-        Type = "Short Answer"
+        Type = "List"
         'This call is required by the Windows Form Designer.
         InitializeComponent()
 

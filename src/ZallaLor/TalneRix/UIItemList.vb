@@ -7,7 +7,7 @@ Public Class UIItemList
     Public Sub New()
         MyBase.New()
 
-        Type = "Short Answer"
+        Type = "List"
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
