@@ -213,9 +213,9 @@ Public Class UItemMatching
             arrQuestionNumbers = New String() {"1.", "2.", "3.", "4.", "5.", "6.", "7.", "8.", "9.", "10.", _
                                    "11.", "12.", "13.", "14.", "15."}
 
-            ' The right texts are copied before the realigning loop because that loop overwrites
-            ' the boxes in place. If row 1 matches 2 and row 2 matches 1, reading the boxes
-            ' directly would give row 2 the text just written into row 1.
+            ' The realigning loop reads the right texts from arrRightText and writes them into
+            ' arrNewText. If row 1 matches 2 and row 2 matches 1, reading the array it writes
+            ' would give row 2 the text just written into row 1.
             For i = 0 To 14
                 arrRightText(i) = rightTB(i).Text
                 arrNewText(i) = rightTB(i).Text
